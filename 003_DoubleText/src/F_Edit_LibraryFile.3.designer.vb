@@ -1,0 +1,57 @@
+Partial Class F_Edit_LibraryFile
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Date_Long As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Time_Short As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Time_Medium As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Time_Long As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_DateandTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedDate_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_List_Marker_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkResponseHistory As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuMarkers_InLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_Message As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_MaximumLineLength As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_MaximumLineLength_Set As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_MaximumLineLength_End As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblHint As System.Windows.Forms.Label
+    Friend WithEvents txtFilename As System.Windows.Forms.TextBox
+    Friend WithEvents lblFilename As System.Windows.Forms.Label
+    Friend WithEvents lblHint1 As System.Windows.Forms.Label
+    Friend WithEvents lblHint2 As System.Windows.Forms.Label
+    Friend WithEvents mnuMarkers_PPCL_Section As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tspTop_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tspSaveButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuMarkers_Edit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Edit_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Edit_Find As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuEdit_Cut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit_Copy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit_Paste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuEdit_Find As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit_Replace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_InLine_Comment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_Message_Begin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_InLine_Message_End As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Create_NewList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Create_AddItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit_Clear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuEdit_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Edit_Clear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Edit_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuEdit_Sep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Import As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Import_TextFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Import_PPCLCode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Import_PPCLCode_FromClipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Import_PPCLCode_SourceFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_PPCL_SectionEnd As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,289 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class F_Wizard_Prompt
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+      Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(F_Wizard_Prompt))
+      Me.tspTop = New System.Windows.Forms.ToolStrip
+      Me.tspOKButton = New System.Windows.Forms.ToolStripButton
+      Me.tspCancelButton = New System.Windows.Forms.ToolStripButton
+      Me.lblMarker = New System.Windows.Forms.Label
+      Me.lblDisplayedName = New System.Windows.Forms.Label
+      Me.txtDisplayedName = New System.Windows.Forms.TextBox
+      Me.txtDefaultValue = New System.Windows.Forms.TextBox
+      Me.lblDefaultValue = New System.Windows.Forms.Label
+      Me.lblExistingMarkers = New System.Windows.Forms.Label
+      Me.lvwExistingMarkers = New System.Windows.Forms.ListView
+      Me.chdrType = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+      Me.chdrDisplayedName = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+      Me.chdrDefaultValue = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+      Me.rdoEditText = New System.Windows.Forms.RadioButton
+      Me.rdoAllLibraryFiles = New System.Windows.Forms.RadioButton
+      Me.lblSyntax = New System.Windows.Forms.Label
+      Me.lblHint3 = New System.Windows.Forms.Label
+      Me.lblHint1 = New System.Windows.Forms.Label
+      Me.lblOptional = New System.Windows.Forms.Label
+      Me.tspTop.SuspendLayout()
+      Me.SuspendLayout()
+      '
+      'tspTop
+      '
+      Me.tspTop.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+      Me.tspTop.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tspOKButton, Me.tspCancelButton})
+      Me.tspTop.Location = New System.Drawing.Point(0, 0)
+      Me.tspTop.Name = "tspTop"
+      Me.tspTop.Size = New System.Drawing.Size(492, 25)
+      Me.tspTop.TabIndex = 12
+      '
+      'tspOKButton
+      '
+      Me.tspOKButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.tspOKButton.Image = CType(resources.GetObject("tspOKButton.Image"), System.Drawing.Image)
+      Me.tspOKButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+      Me.tspOKButton.ImageTransparentColor = System.Drawing.Color.Magenta
+      Me.tspOKButton.Name = "tspOKButton"
+      Me.tspOKButton.Size = New System.Drawing.Size(23, 22)
+      Me.tspOKButton.Text = "OK (Enter)"
+      '
+      'tspCancelButton
+      '
+      Me.tspCancelButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+      Me.tspCancelButton.Image = CType(resources.GetObject("tspCancelButton.Image"), System.Drawing.Image)
+      Me.tspCancelButton.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+      Me.tspCancelButton.ImageTransparentColor = System.Drawing.Color.Magenta
+      Me.tspCancelButton.Name = "tspCancelButton"
+      Me.tspCancelButton.Size = New System.Drawing.Size(23, 22)
+      Me.tspCancelButton.Text = "Close (Esc)"
+      '
+      'lblMarker
+      '
+      Me.lblMarker.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.lblMarker.Image = CType(resources.GetObject("lblMarker.Image"), System.Drawing.Image)
+      Me.lblMarker.Location = New System.Drawing.Point(15, 43)
+      Me.lblMarker.Name = "lblMarker"
+      Me.lblMarker.Size = New System.Drawing.Size(465, 13)
+      Me.lblMarker.TabIndex = 14
+      Me.lblMarker.Text = "Required Prompt"
+      Me.lblMarker.TextAlign = System.Drawing.ContentAlignment.TopCenter
+      '
+      'lblDisplayedName
+      '
+      Me.lblDisplayedName.AutoSize = True
+      Me.lblDisplayedName.Image = CType(resources.GetObject("lblDisplayedName.Image"), System.Drawing.Image)
+      Me.lblDisplayedName.Location = New System.Drawing.Point(12, 66)
+      Me.lblDisplayedName.Name = "lblDisplayedName"
+      Me.lblDisplayedName.Size = New System.Drawing.Size(84, 13)
+      Me.lblDisplayedName.TabIndex = 15
+      Me.lblDisplayedName.Text = "Displayed Name"
+      '
+      'txtDisplayedName
+      '
+      Me.txtDisplayedName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.txtDisplayedName.Location = New System.Drawing.Point(15, 82)
+      Me.txtDisplayedName.Name = "txtDisplayedName"
+      Me.txtDisplayedName.Size = New System.Drawing.Size(465, 20)
+      Me.txtDisplayedName.TabIndex = 0
+      '
+      'txtDefaultValue
+      '
+      Me.txtDefaultValue.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.txtDefaultValue.Location = New System.Drawing.Point(15, 121)
+      Me.txtDefaultValue.Name = "txtDefaultValue"
+      Me.txtDefaultValue.Size = New System.Drawing.Size(465, 20)
+      Me.txtDefaultValue.TabIndex = 1
+      '
+      'lblDefaultValue
+      '
+      Me.lblDefaultValue.AutoSize = True
+      Me.lblDefaultValue.Image = CType(resources.GetObject("lblDefaultValue.Image"), System.Drawing.Image)
+      Me.lblDefaultValue.Location = New System.Drawing.Point(12, 105)
+      Me.lblDefaultValue.Name = "lblDefaultValue"
+      Me.lblDefaultValue.Size = New System.Drawing.Size(71, 13)
+      Me.lblDefaultValue.TabIndex = 17
+      Me.lblDefaultValue.Text = "Default Value"
+      '
+      'lblExistingMarkers
+      '
+      Me.lblExistingMarkers.AutoSize = True
+      Me.lblExistingMarkers.Image = CType(resources.GetObject("lblExistingMarkers.Image"), System.Drawing.Image)
+      Me.lblExistingMarkers.Location = New System.Drawing.Point(12, 153)
+      Me.lblExistingMarkers.Name = "lblExistingMarkers"
+      Me.lblExistingMarkers.Size = New System.Drawing.Size(95, 13)
+      Me.lblExistingMarkers.TabIndex = 18
+      Me.lblExistingMarkers.Text = "Existing Prompts in"
+      '
+      'lvwExistingMarkers
+      '
+      Me.lvwExistingMarkers.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.lvwExistingMarkers.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.chdrType, Me.chdrDisplayedName, Me.chdrDefaultValue})
+      Me.lvwExistingMarkers.FullRowSelect = True
+      Me.lvwExistingMarkers.Location = New System.Drawing.Point(15, 169)
+      Me.lvwExistingMarkers.MultiSelect = False
+      Me.lvwExistingMarkers.Name = "lvwExistingMarkers"
+      Me.lvwExistingMarkers.Size = New System.Drawing.Size(465, 143)
+      Me.lvwExistingMarkers.TabIndex = 4
+      Me.lvwExistingMarkers.UseCompatibleStateImageBehavior = False
+      Me.lvwExistingMarkers.View = System.Windows.Forms.View.Details
+      '
+      'chdrType
+      '
+      Me.chdrType.Text = "Type"
+      Me.chdrType.Width = 106
+      '
+      'chdrDisplayedName
+      '
+      Me.chdrDisplayedName.Text = "Displayed Name"
+      Me.chdrDisplayedName.Width = 180
+      '
+      'chdrDefaultValue
+      '
+      Me.chdrDefaultValue.Text = "Default Value"
+      Me.chdrDefaultValue.Width = 126
+      '
+      'rdoEditText
+      '
+      Me.rdoEditText.AutoSize = True
+      Me.rdoEditText.BackgroundImage = CType(resources.GetObject("rdoEditText.BackgroundImage"), System.Drawing.Image)
+      Me.rdoEditText.Checked = True
+      Me.rdoEditText.Location = New System.Drawing.Point(113, 151)
+      Me.rdoEditText.Name = "rdoEditText"
+      Me.rdoEditText.Size = New System.Drawing.Size(62, 17)
+      Me.rdoEditText.TabIndex = 2
+      Me.rdoEditText.TabStop = True
+      Me.rdoEditText.Text = "edit text"
+      Me.rdoEditText.UseVisualStyleBackColor = True
+      '
+      'rdoAllLibraryFiles
+      '
+      Me.rdoAllLibraryFiles.AutoSize = True
+      Me.rdoAllLibraryFiles.BackgroundImage = CType(resources.GetObject("rdoAllLibraryFiles.BackgroundImage"), System.Drawing.Image)
+      Me.rdoAllLibraryFiles.Location = New System.Drawing.Point(181, 151)
+      Me.rdoAllLibraryFiles.Name = "rdoAllLibraryFiles"
+      Me.rdoAllLibraryFiles.Size = New System.Drawing.Size(108, 17)
+      Me.rdoAllLibraryFiles.TabIndex = 3
+      Me.rdoAllLibraryFiles.Text = "plus all library files"
+      Me.rdoAllLibraryFiles.UseVisualStyleBackColor = True
+      '
+      'lblSyntax
+      '
+      Me.lblSyntax.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+      Me.lblSyntax.AutoSize = True
+      Me.lblSyntax.Image = CType(resources.GetObject("lblSyntax.Image"), System.Drawing.Image)
+      Me.lblSyntax.Location = New System.Drawing.Point(12, 315)
+      Me.lblSyntax.Name = "lblSyntax"
+      Me.lblSyntax.Size = New System.Drawing.Size(196, 13)
+      Me.lblSyntax.TabIndex = 19
+      Me.lblSyntax.Text = "Syntax: May appear anywhere on a line."
+      '
+      'lblHint3
+      '
+      Me.lblHint3.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.lblHint3.AutoSize = True
+      Me.lblHint3.Image = CType(resources.GetObject("lblHint3.Image"), System.Drawing.Image)
+      Me.lblHint3.Location = New System.Drawing.Point(372, 153)
+      Me.lblHint3.Name = "lblHint3"
+      Me.lblHint3.Size = New System.Drawing.Size(111, 13)
+      Me.lblHint3.TabIndex = 20
+      Me.lblHint3.Text = "(double click to reuse)"
+      '
+      'lblHint1
+      '
+      Me.lblHint1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.lblHint1.AutoSize = True
+      Me.lblHint1.Image = CType(resources.GetObject("lblHint1.Image"), System.Drawing.Image)
+      Me.lblHint1.Location = New System.Drawing.Point(432, 66)
+      Me.lblHint1.Name = "lblHint1"
+      Me.lblHint1.Size = New System.Drawing.Size(51, 13)
+      Me.lblHint1.TabIndex = 21
+      Me.lblHint1.Text = "(required)"
+      '
+      'lblOptional
+      '
+      Me.lblOptional.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+      Me.lblOptional.AutoSize = True
+      Me.lblOptional.Image = CType(resources.GetObject("lblOptional.Image"), System.Drawing.Image)
+      Me.lblOptional.Location = New System.Drawing.Point(433, 105)
+      Me.lblOptional.Name = "lblOptional"
+      Me.lblOptional.Size = New System.Drawing.Size(50, 13)
+      Me.lblOptional.TabIndex = 22
+      Me.lblOptional.Text = "(optional)"
+      '
+      'F_Wizard_Prompt
+      '
+      Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+      Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+      Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
+      Me.ClientSize = New System.Drawing.Size(492, 337)
+      Me.Controls.Add(Me.lblOptional)
+      Me.Controls.Add(Me.lblHint1)
+      Me.Controls.Add(Me.lblHint3)
+      Me.Controls.Add(Me.lblSyntax)
+      Me.Controls.Add(Me.rdoAllLibraryFiles)
+      Me.Controls.Add(Me.rdoEditText)
+      Me.Controls.Add(Me.lvwExistingMarkers)
+      Me.Controls.Add(Me.lblExistingMarkers)
+      Me.Controls.Add(Me.txtDefaultValue)
+      Me.Controls.Add(Me.lblDefaultValue)
+      Me.Controls.Add(Me.txtDisplayedName)
+      Me.Controls.Add(Me.lblDisplayedName)
+      Me.Controls.Add(Me.lblMarker)
+      Me.Controls.Add(Me.tspTop)
+      Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+      Me.KeyPreview = True
+      Me.MinimizeBox = False
+      Me.MinimumSize = New System.Drawing.Size(500, 371)
+      Me.Name = "F_Wizard_Prompt"
+      Me.ShowInTaskbar = False
+      Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+      Me.Text = "Prompt Wizard"
+      Me.tspTop.ResumeLayout(False)
+      Me.tspTop.PerformLayout()
+      Me.ResumeLayout(False)
+      Me.PerformLayout()
+
+  End Sub
+  Friend WithEvents tspTop As System.Windows.Forms.ToolStrip
+  Friend WithEvents tspOKButton As System.Windows.Forms.ToolStripButton
+  Friend WithEvents tspCancelButton As System.Windows.Forms.ToolStripButton
+  Friend WithEvents lblMarker As System.Windows.Forms.Label
+  Friend WithEvents lblDisplayedName As System.Windows.Forms.Label
+  Friend WithEvents txtDisplayedName As System.Windows.Forms.TextBox
+  Friend WithEvents txtDefaultValue As System.Windows.Forms.TextBox
+  Friend WithEvents lblDefaultValue As System.Windows.Forms.Label
+  Friend WithEvents lblExistingMarkers As System.Windows.Forms.Label
+  Friend WithEvents lvwExistingMarkers As System.Windows.Forms.ListView
+  Friend WithEvents chdrDisplayedName As System.Windows.Forms.ColumnHeader
+  Friend WithEvents chdrDefaultValue As System.Windows.Forms.ColumnHeader
+  Friend WithEvents rdoEditText As System.Windows.Forms.RadioButton
+  Friend WithEvents rdoAllLibraryFiles As System.Windows.Forms.RadioButton
+  Friend WithEvents chdrType As System.Windows.Forms.ColumnHeader
+  Friend WithEvents lblSyntax As System.Windows.Forms.Label
+  Friend WithEvents lblHint3 As System.Windows.Forms.Label
+  Friend WithEvents lblHint1 As System.Windows.Forms.Label
+  Friend WithEvents lblOptional As System.Windows.Forms.Label
+
+End Class

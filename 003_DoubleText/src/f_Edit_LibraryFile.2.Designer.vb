@@ -1,0 +1,57 @@
+Partial Class F_Edit_LibraryFile
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tspTop As System.Windows.Forms.ToolStrip
+    Friend WithEvents tspOKButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tspCancelButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents lblReminder As System.Windows.Forms.Label
+    Friend WithEvents txtReminder As System.Windows.Forms.TextBox
+    Friend WithEvents txtTitle As System.Windows.Forms.TextBox
+    Friend WithEvents rtbText As System.Windows.Forms.RichTextBox
+    Friend WithEvents chkPPCLFile As System.Windows.Forms.CheckBox
+    Friend WithEvents lblLibrary As System.Windows.Forms.Label
+    Friend WithEvents txtLibrary As System.Windows.Forms.TextBox
+    Friend WithEvents mnuMarkers As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuMarkers_Prompt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Required As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Optional As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Prompt_Repeating As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Filler_ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Filler_Single As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Filler_Persistent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Filler_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Prompt_Filler_End As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Prompt_Insert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Block As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Block_Single As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Block_Repeating As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Block_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Block_End As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Create As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Marker As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Marker_Local As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Marker_Public As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Marker_Tree As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_List_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_PPCL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedDate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedDate_mdyyyy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedDate_mmddyyyy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedDate_mmmmdyyyy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_Weekday As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_Weekday_FullName As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_Weekday_Abbreviated As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedTime_hhmm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_FixedTime_hhmmss As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Date As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Time As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Date_Short As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMarkers_Calendar_LocaleAware_Date_Medium As System.Windows.Forms.ToolStripMenuItem
+End Class
