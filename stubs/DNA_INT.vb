@@ -1,0 +1,2 @@
+Module DNA_INT
+End Module
