@@ -14,7 +14,7 @@ Public Class C_Wrap_Text
 
         Dim workText As String = ""
         Dim CrLf As String
-        Dim s As belneza_strings.C_Strings
+        Dim s As tgs_strings.C_Strings
 
         'for our purposes here, we will use the form feed...
         'this is an ansi
@@ -28,7 +28,7 @@ Public Class C_Wrap_Text
 
         If RemoveCrLf Then CrLf = ""
 
-        s = New belneza_strings.C_Strings
+        s = New tgs_strings.C_Strings
 
         workText = s.ReplaceString(unwrappedText, vbNullString, CrLf)
 

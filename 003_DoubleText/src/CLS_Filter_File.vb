@@ -197,7 +197,7 @@ Public Class C_Filter_File
         Dim LastLevel As Integer = 0
         Dim f As Boolean = False
         Dim toA As New tgs_arrays.C_Arrays
-        Dim oSort As tgs_bubblesort.C_Integer_Sort_ASC
+        Dim oSort As dradeto.C_Integer_Sort_ASC
         Dim irow As Integer = 0
 
         ' The linear search keeps Levels free of duplicates. The order of first appearance does
@@ -225,7 +225,7 @@ Public Class C_Filter_File
 
         Next
 
-        oSort = New tgs_bubblesort.C_Integer_Sort_ASC
+        oSort = New dradeto.C_Integer_Sort_ASC
         ' Levels must be ascending here, since a level's position in it becomes the new level.
         oSort.Sort(Levels, Nothing, True)
         oSort = Nothing

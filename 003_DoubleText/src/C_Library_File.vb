@@ -305,8 +305,8 @@ Partial Public Class C_Library_File
     ''' </summary>
     Public ReadOnly Property HistoryFilename(ByVal UserID As String, Optional ByVal NewExtension As Boolean = True) As String
         Get
-            Dim FF As New belneza_folders_and_files.C_Folders_And_Files
-            Dim SB As New belneza_stringbuilder.C_StringBuilder
+            Dim FF As New tgs_folders_and_files.C_Folders_And_Files
+            Dim SB As New tgs_stringbuilder.C_StringBuilder
             With SB
                 .AppendString(mtLibraryPath)
                 .AppendString("\")
@@ -391,8 +391,8 @@ Partial Public Class C_Library_File
     Public ReadOnly Property NotePadFileName() As String
         Get
             ' Notepads are always stored in the DbN extension
-            Dim FF As New belneza_folders_and_files.C_Folders_And_Files
-            Dim SB As New belneza_stringbuilder.C_StringBuilder
+            Dim FF As New tgs_folders_and_files.C_Folders_And_Files
+            Dim SB As New tgs_stringbuilder.C_StringBuilder
             With SB
                 .AppendString(mtLibraryPath)
                 .AppendString("\")
@@ -553,7 +553,7 @@ Partial Public Class C_Library_File
         ReDim miPPCL_GOTO_OldLineNumber(-1)
 
         'Loads text into Extended Listbox
-        Dim SB As New belneza_stringbuilder.C_StringBuilder
+        Dim SB As New tgs_stringbuilder.C_StringBuilder
 
         Dim FileStream As IO.StreamReader = Nothing
         Try
@@ -627,7 +627,7 @@ Partial Public Class C_Library_File
         Dim ContinuedMarker As String = ""
         Dim MarkerFind As BLL_FindMarker = Nothing
         Dim Marker As C_Marker = Nothing
-        Dim TmpStrArray As New belneza_arrays.C_Arrays
+        Dim TmpStrArray As New tgs_arrays.C_Arrays
 
         Do While FileStream.Peek <> -1
             ' Read in and process type 
@@ -878,7 +878,7 @@ Partial Public Class C_Library_File
             mbBlockRecurring(tmpPtr) = True
         End If
 
-        Dim TmpStr As New belneza_strings.C_Strings
+        Dim TmpStr As New tgs_strings.C_Strings
         SegBlock = MarkerText.Split(CChar("/"))
         ' The text after the first "/" is split on "^^". "BB/Intro^^Main" gives name Intro and
         ' group Main, and "BB/Intro" gives an empty group. Any later "/" cuts the name short.

@@ -3,7 +3,7 @@ Option Compare Binary
 Option Infer Off
 
 Imports tgs_arrays
-Imports tgs_bubblesort
+Imports dradeto
 Imports tgs_folders_and_files
 
 ''' <summary>

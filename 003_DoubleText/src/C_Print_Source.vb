@@ -6,7 +6,7 @@
 Public Class C_Print_Source
 
     ' Private Variables
-    Private _el As tgs_extended_listbox.C_Extended_Listbox
+    Private _el As dradeto.C_Listbox_Extension
     Private _lb As System.Windows.Forms.ListBox
     Private _rtb As New System.Windows.Forms.RichTextBox
     Private _tb As System.Windows.Forms.TextBox
@@ -32,7 +32,7 @@ Public Class C_Print_Source
         _sourceType = SrcType.Listbox
     End Sub
 
-    Public Sub New(ByVal inExtListbox As tgs_extended_listbox.C_Extended_Listbox, ByVal inFont As System.Drawing.Font)
+    Public Sub New(ByVal inExtListbox As dradeto.C_Listbox_Extension, ByVal inFont As System.Drawing.Font)
         _el = inExtListbox
         _rtb.Font = inFont
         _sourceType = SrcType.ExtendedListbox

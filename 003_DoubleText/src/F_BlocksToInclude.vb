@@ -141,7 +141,7 @@ Public Class F_BlocksToInclude
 
         Dim liLoop As Integer
         Dim lsCurrentGROUP As String
-        Dim loSortObject As tgs_bubblesort.C_String_Sort_ASC
+        Dim loSortObject As dradeto.C_String_Sort_ASC
 
         Dim loListItemString As ListViewItem
         Dim loBlockGroupsList As ListViewGroup
@@ -155,7 +155,7 @@ Public Class F_BlocksToInclude
         For liLoop = 0 To (moLibraryFile.BlockCount - 1)
             laBlockN(liLoop) = liLoop.ToString
         Next liLoop
-        loSortObject = New tgs_bubblesort.C_String_Sort_ASC()
+        loSortObject = New dradeto.C_String_Sort_ASC()
         ' laBlockN is reordered along with the groups, so each sorted entry keeps its original
         ' block index. For example, groups B, A, B give A(1), B(0), B(2).
         Call loSortObject.Sort(laBlockGroup, laBlockN, True)

@@ -1,11 +1,11 @@
 Imports System.IO
 
 Imports belneza_listbox
-Imports belneza_listview
+Imports tgs_listview
 Imports belneza_textbox
-Imports belneza_strings
-Imports belneza_stringbuilder
-Imports belneza_folders_and_files
+Imports tgs_strings
+Imports tgs_stringbuilder
+Imports tgs_folders_and_files
 
 Public Class F_Filter_Wizard
 

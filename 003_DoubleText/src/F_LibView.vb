@@ -280,7 +280,7 @@ Public Class F_LibView
 
         With lstLibraryFiles
             If .SelectedIndex > -1 Then                     ' Am I looking at anything?
-                Dim Folder As New belneza_folders_and_files.C_Folders_And_Files
+                Dim Folder As New tgs_folders_and_files.C_Folders_And_Files
                 Dim Filename As String = Folder.FilenameFromPath(moListboxExtension.Tag(.SelectedIndex), False)
                 moLibFiles.Remove(Folder.FilenameSansExtension(Filename))
                 moLibFiles.Save()
@@ -350,7 +350,7 @@ Public Class F_LibView
 
         TurnOffTopMost()
 
-        Dim Folder As New belneza_folders_and_files.C_Folders_And_Files
+        Dim Folder As New tgs_folders_and_files.C_Folders_And_Files
         Dim Path As String = ""
 
         If Folder.BrowseForFolder(mtFullPaths(cmbPaths.SelectedIndex), _
@@ -526,7 +526,7 @@ Public Class F_LibView
 
     Private Sub AddLibraryPath(ByVal NewPath As String)
 
-        Dim Folder As New belneza_folders_and_files.C_Folders_And_Files
+        Dim Folder As New tgs_folders_and_files.C_Folders_And_Files
         Dim PathExists As Boolean = False
         Dim Counter As Integer
 
@@ -553,7 +553,7 @@ Public Class F_LibView
         End Select
 
         If PathExists = False Then
-            Dim Arrays As New belneza_arrays.C_Arrays
+            Dim Arrays As New tgs_arrays.C_Arrays
             Arrays.AddStringToArray(mtFullPaths, NewPath)
             ' The array must grow before this line, because selecting the new entry raises
             ' SelectedIndexChanged, which calls PopulateListbox and reads mtFullPaths at that same

@@ -1,6 +1,6 @@
-Imports belneza_folders_and_files
-Imports belneza_stringbuilder
-Imports belneza_strings
+Imports tgs_folders_and_files
+Imports tgs_stringbuilder
+Imports tgs_strings
 
 Public Class F_Wizard_List_Tree
 

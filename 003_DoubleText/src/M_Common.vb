@@ -1,4 +1,4 @@
-Imports belneza_stringbuilder
+Imports tgs_stringbuilder
 
 Public Module M_Common
 
