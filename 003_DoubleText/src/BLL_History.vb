@@ -312,13 +312,13 @@ Public Class BLL_History
                     Case "1"
 
                         ' Section rows need exactly two fields, a name and a line number. The
-                        ' section type is always BookmarkName and the increment is always "0".
+                        ' section type is always Unknown and the increment is always "0".
                         If atFields.GetUpperBound(0) <> 1 Then
                             Continue While
                         End If
 
                         IncrementHistorySequence(M_Enums.HistoryType.Section)
-                        loArray.AddStringToArray(moHistory_Responses.SectionType, CStr(M_Enums.SectionType.BookmarkName))
+                        loArray.AddStringToArray(moHistory_Responses.SectionType, CStr(M_Enums.PPCLSectionType.Unknown))
                         loArray.AddStringToArray(moHistory_Responses.SectionName, atFields(0))
                         loArray.AddStringToArray(moHistory_Responses.SectionLineNumber, atFields(1))
                         loArray.AddStringToArray(moHistory_Responses.SectionIncrement, "0")

@@ -777,7 +777,7 @@ Public Class BLL_Repeater
                 Iteration)
             objArrays.AddStringToArray(moHistory_Responses.BlockName,
                 Name)
-            objArrays.AddStringToArray(moHistory_Responses.BlockName,
+            objArrays.AddStringToArray(moHistory_Responses.BlockGroupName,
                 GroupName)
         End If
     End Sub

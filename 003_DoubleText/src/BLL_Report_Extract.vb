@@ -248,7 +248,7 @@ Public Class BLL_Report_Extract
 
 		'  This row is to be processed
 		'  ===========================
-		If moFilterFile.ActionLBL(i) Then
+		If moFilterFile.IsOneTimeParent(i) Then
 			'  Only output if the parent has not already been done once
 			'  ========================================================
 			If moFilterFile.OneTimeParentFound(i) Then

@@ -260,7 +260,7 @@ Partial Public Class C_Library_File
     End Property
     Public ReadOnly Property FileRow(ByVal Index As Integer) As String
         Get
-            Dim TmpText As String = moExtendedListbox.Text(Index)
+            Dim TmpText As String = moExtendedListbox.get_Text(Index)
             Return TmpText
         End Get
     End Property

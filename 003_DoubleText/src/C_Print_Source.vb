@@ -209,7 +209,7 @@ Public Class C_Print_Source
         Dim iIndex As Int32
         With sbContent
             For iIndex = 0 To _el.BottomIndex
-                .Append(_el.Text(iIndex))
+                .Append(_el.get_Text(iIndex))
                 .Append(vbNewLine)
             Next
             Try

@@ -311,12 +311,6 @@ Partial Public Class F_Edit_LibraryFile
 
 
 #Region " RTF "
-  ' Win32 API Import
-  Private Declare Auto Function SendMessage Lib "user32.dll" ( _
-    ByVal hWnd As IntPtr, _
-    ByVal wMsg As Integer, _
-    ByVal wParam As IntPtr, _
-    ByVal lParam As IntPtr) As IntPtr
 
     Private Sub RichtextboxBeginUpdate()
       ' A wParam of 0 stops the control repainting, which hides the flicker of the temporary

@@ -415,7 +415,7 @@ Public Class F_Insert
 					lo_List = CType(loObject, C_List)
 					Me.tspLocalListsComboBox.Items.Add(lo_List.Name)
 					For i = 0 To lo_List.ItemCount - 1
-						Me.tspLocalListsComboBox.Items.Add("   " & lo_List.Item(i))
+						Me.tspLocalListsComboBox.Items.Add("   " & lo_List(i))
 					Next
 					lo_List = Nothing
 				Next

@@ -38,6 +38,26 @@ Public Class F_LibView
 
     End Sub
 
+    ''' <summary>
+    ''' Restores the window and the Title/Filename choice from the settings that FormClosing and
+    ''' Resize keep, binds the list box to the file list and fills it.
+    ''' </summary>
+    Private Sub F_LivView_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Me.Top = AppINIValues.LibViewTop
+        Me.Left = AppINIValues.LibViewLeft
+        Me.Width = AppINIValues.LibViewWidth
+        Me.Height = AppINIValues.LibViewHeight
+        Me.WindowState = AppINIValues.LibViewState
+
+        rdoFilenames.Checked = AppINIValues.LibViewShowFilenames
+        rdoTitles.Checked = Not AppINIValues.LibViewShowFilenames
+
+        moListboxExtension.Bind(lstLibraryFiles)
+        PopulateListbox()
+
+    End Sub
+
     Private Sub F_LibView_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         mbLoadingForm = False
     End Sub
@@ -226,7 +246,7 @@ Public Class F_LibView
         Dim Item As String
         Item = ""
         For Counter = 0 To moListboxExtension.BottomIndex
-            Item = moListboxExtension.Text(Counter)
+            Item = moListboxExtension.get_Text(Counter)
             If tht_HashTable.Contains(Item) Then
                 tht_HashTable.Remove(Item)
             End If

@@ -349,7 +349,7 @@ Partial Public Class F_MDIMain
 		If cmbTimestamps.SelectedIndex < 0 Then Exit Sub
 		If moHistory Is Nothing Then Exit Sub
 		Call TurnOnHourglass()
-		moHistoryRepeat = moHistory.Item(TimeStampIndex())
+		moHistoryRepeat = moHistory(TimeStampIndex())
 		
 		iHst = 0
 		oMar = New C_Marker
@@ -358,9 +358,9 @@ Partial Public Class F_MDIMain
 		For iSeq = 0 To moHistoryRepeat.HistoryType.GetUpperBound(0)
 			iHst = moHistoryRepeat.HistoryIndex(iSeq)
 			Select Case CInt(moHistoryRepeat.HistoryType(iSeq))
-				Case HistoryAction.Block
+				Case HistoryType.Block
 					AddBlock(iHst)
-				Case HistoryAction.Markers
+				Case HistoryType.Marker
 					oMar.Key = moHistoryRepeat.MarkerKey(iHst)
 					Select Case moHistoryRepeat.MarkerKey(iHst)
 						' Markers with these keys are shown as sections, not as markers.
@@ -369,10 +369,10 @@ Partial Public Class F_MDIMain
 						Case Else
 							AddMarker(iHst, oMar.KeyName)
 					End Select
-				Case HistoryAction.Inserts
+				Case HistoryType.Insert
 					oMar.Key = moHistoryRepeat.InsertKey(iHst)
 					AddInsert(iHst, oMar.KeyName)
-				Case HistoryAction.Sections
+				Case HistoryType.Section
 					AddSection(iHst)
 			End Select
 			rtbHistory.AppendText(vbCrLf)
@@ -942,7 +942,7 @@ Partial Public Class F_MDIMain
 				End Select
 				' The Tag holds the file's full path. LibraryPath, CopyOrMove and the reselection
 				' by tag all read it back.
-				lvwItem.Tag = txtLocalPath.Text & "\" & oFiles.Item(i)
+				lvwItem.Tag = txtLocalPath.Text & "\" & oFiles(i)
 				' Count before the add is the new row's index, so rows 1, 3, 5 and so on get the
 				' alternate background. A non-zero remainder converts to True.
 				If lvwFiles.Items.Count Mod 2 Then

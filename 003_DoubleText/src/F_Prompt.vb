@@ -98,7 +98,7 @@ Public Class F_Prompt
                 oList = oObj
                 tspLocalListsComboBox.Items.Add(oList.Name)
                 For iCounter = 0 To oList.ItemCount - 1
-                    tspLocalListsComboBox.Items.Add("   " & oList.Item(iCounter))
+                    tspLocalListsComboBox.Items.Add("   " & oList(iCounter))
                 Next
                 oList = Nothing
             Next

@@ -20,7 +20,7 @@ Friend Class F_Wizard_List_Create
     Dim bFailed As Boolean
 
     Select Case M_Common.KeepChangedData(Me, mbDataChanged, Nothing)
-      Case M_Common.KeepDataResult.SaveData
+      Case M_Enums.DataChanged.Save
         'User wants to save
         If EditOK() Then
           BuildMarker(bFailed)
@@ -35,9 +35,9 @@ Friend Class F_Wizard_List_Create
           e.Cancel = True
           Exit Sub
         End If
-      Case M_Common.KeepDataResult.DiscardData
+      Case M_Enums.DataChanged.NotSave
         'User Does not want to save
-      Case M_Common.KeepDataResult.CancelClose
+      Case M_Enums.DataChanged.Cancel
         'User canceled closing
         e.Cancel = True
         Exit Sub
@@ -146,7 +146,7 @@ Friend Class F_Wizard_List_Create
 
         s = tItems(i).Trim
         If s.Length > 0 Then
-          If InvalidMarkerCharacter(s, True, gsUNDERSCORE) Then
+          If InvalidMarkerCharacter(s, True, strUNDERSCORE) Then
             With oStringBuilder
               .Clear()
               .AppendString("This list item contained one or more illegal characters ... ~@^<>/ ...")
@@ -199,7 +199,7 @@ Friend Class F_Wizard_List_Create
       Me.txtListName.Focus()
       Exit Function
     End If
-    If InvalidMarkerCharacter(Me.txtListName.Text, False, gsUNDERSCORE) Then
+    If InvalidMarkerCharacter(Me.txtListName.Text, False, strUNDERSCORE) Then
       MayNotContainMessage("List Name")
       Me.txtListName.Focus()
       Exit Function

@@ -31,7 +31,7 @@ Public Class F_Wizard_List_Tree
 
   Private Sub F_Wizard_List_Tree_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
     Select Case KeepChangedData(Me, mbDataChanged, Nothing)
-      Case ReturnCode.SaveChangedData                       'Yes clicked
+      Case DataChanged.Save                       'Yes clicked
         If EditOK() Then
           BuildMarker()
           mbOKClicked = True
@@ -39,8 +39,8 @@ Public Class F_Wizard_List_Tree
           e.Cancel = True
           Exit Sub
         End If
-      Case ReturnCode.DoNotSaveChangedData                  'No clicked
-      Case ReturnCode.CancelOperation                       'Cancel clicked
+      Case DataChanged.NotSave                    'No clicked
+      Case DataChanged.Cancel                     'Cancel clicked
         e.Cancel = True
         Exit Sub
     End Select

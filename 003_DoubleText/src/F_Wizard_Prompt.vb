@@ -36,14 +36,14 @@ Public Class F_Wizard_Prompt
 
   Private Sub F_PromptWizard_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-    Dim eConfirmResponse As yes_no_cancel
+    Dim eConfirmResponse As DataChanged
 
     'Assume the user is closing form without saving changes
     eConfirmResponse = KeepChangedData(Me, mbDataChanged, Nothing)
 
     Select Case eConfirmResponse
 
-      Case yes_no_cancel.yes  'Save changes; but do not close form if EditOK fails
+      Case DataChanged.Save  'Save changes; but do not close form if EditOK fails
 
         ' If the edits fail, closing is cancelled and Exit Sub skips the INI write, so the user
         ' can correct the input.
@@ -61,9 +61,9 @@ Public Class F_Wizard_Prompt
         End If
 
 
-      Case yes_no_cancel.no
+      Case DataChanged.NotSave
 
-      Case yes_no_cancel.cancel
+      Case DataChanged.Cancel
 
         e.Cancel = True
 

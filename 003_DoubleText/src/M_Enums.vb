@@ -78,6 +78,15 @@ Public Module M_Enums
         Activation
     End Enum
 
+    ''' <summary>
+    ''' The result of M_Common.KeepChangedData: 0 save, 1 do not save, 2 cancel.
+    ''' </summary>
+    Enum DataChanged
+        Save
+        NotSave
+        Cancel
+    End Enum
+
     Enum PPCLSectionType
         Begin
         Incremental

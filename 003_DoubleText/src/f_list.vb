@@ -336,7 +336,7 @@ Public Class F_List
         ' Populate the list box 
         For i As Integer = 0 To moList.ItemCount - 1
             ' Entries are added as strings, and OK returns the selected item's text.
-            lt = moList.Item(i)
+            lt = moList(i)
             lstList.Items.Add(lt)
 
             ' Zero doubles as "not yet found", so with no match the first entry is preselected. A
