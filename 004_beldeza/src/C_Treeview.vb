@@ -79,21 +79,22 @@ Public Class C_Treeview
     ''' <summary>
     ''' Same as above with a caller-chosen highlight color.
     ''' </summary>
-    Public Sub SearchNodesByText(ByRef NodeCollection As TreeNodeCollection, ByVal SearchText As String, ByVal HiliteColor As Color)
-        If NodeCollection.Count <= 0 Then Exit Sub
+    Public Function SearchNodesByText(ByRef NodeCollection As TreeNodeCollection, ByVal SearchText As String, ByVal HiliteColor As Color) As Integer
+        If NodeCollection.Count <= 0 Then Exit Function
         Dim lSearchText As String = SearchText.ToLower
         Dim oNode As TreeNode
         For Each oNode In NodeCollection
             If oNode.Text.ToLower.Contains(lSearchText) = True Then
                 oNode.BackColor = HiliteColor
+                SearchNodesByText += 1
                 'expand all parent nodes
                 oNode.EnsureVisible()
             Else
                 oNode.BackColor = Color.White
             End If
-            SearchNodesByText(oNode.Nodes, SearchText, HiliteColor)
+            SearchNodesByText += SearchNodesByText(oNode.Nodes, SearchText, HiliteColor)
         Next
-    End Sub
+    End Function
 
 #End Region
 
