@@ -298,14 +298,14 @@ Public Class BLL_History
                     Continue While
                 End If
 
-                If ltNewRow.StartsWith("2") = False Then
-                    atFields = loString.SplitMultiple(ltNewRow, "%^&", True)
-                End If
+                ' The first character of the row is the row type. Orphan rows are not split; in
+                ' the others it is removed from the first field.
+                ltRowType = ltNewRow.Substring(0, 1)
 
-                ' The first character of the first field is the row type, and it is removed from
-                ' that field.
-                ltRowType = atFields(0).Substring(0, 1)
-                atFields(0) = atFields(0).Substring(1)
+                If ltRowType <> "2" Then
+                    atFields = loString.SplitMultiple(ltNewRow, "%^&", True)
+                    atFields(0) = atFields(0).Substring(1)
+                End If
 
                 Select Case ltRowType
 
@@ -416,6 +416,11 @@ Public Class BLL_History
             End If
 
         End While
+
+        ' An insert still open at the end of the file is stored as the next row would store it.
+        If lbInserts Then
+            loArray.AddStringToArray(moHistory_Responses.InsertUsersResponse, loString.RemoveTrailingChar(atFields(2), "%^&"))
+        End If
 
         ' Saves the last repeat, which has no following header to trigger it.
         If moHistory_Responses Is Nothing = False Then

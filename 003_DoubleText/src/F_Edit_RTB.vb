@@ -291,9 +291,9 @@ Public Class F_Edit_RTB
     End Sub
     Public Sub Save()
         Try
-            ' SaveFile with only a path writes rich text, matching the RichText format used by
-            ' LoadTheFile.
-            rtbText.SaveFile(mtFilePath)
+            ' Rich text, matching the RichText format used by LoadTheFile. (Mono's SaveFile with
+            ' only a path writes plain text unless the name ends in ".rtf".)
+            rtbText.SaveFile(mtFilePath, RichTextBoxStreamType.RichText)
             ' On failure the flag stays set, so closing still asks about unsaved changes.
             mbDataChanged = False
         Catch ex As Exception
