@@ -72,11 +72,13 @@ Public Class NotePadHistoryTests
     <Fact>
     Public Sub J20_EditNotePadWritesRtfAndTheTabShowsIt()
         Dim lsFolder As String = NewLibrary()
+        IO.File.WriteAllText(IO.Path.Combine(lsFolder, "Letter.DbN"), "{\rtf1\ansi Call \b Jim\b0  back\par}")
         Dim loMain As F_MDIMain = Displayed(lsFolder)
+        Assert.Equal("Call Jim back", loMain.rtbNotePad.Text.Trim)
         Dim lsSeen As String = ""
         WhenShown(Of F_Edit_RTB)(
             Sub(f)
-                lsSeen = f.Text & "|" & f.rtbText.Text
+                lsSeen = f.Text & "|" & f.rtbText.Text.Trim
                 f.rtbText.Text = "Call Jim back"
                 f.rtbText.Select(0, 4)
                 f.tspBoldButton.PerformClick()
@@ -92,7 +94,7 @@ Public Class NotePadHistoryTests
             End Sub)
         loMain.mnuEdit_NotePad.PerformClick()
 
-        Assert.Equal("Edit Note Pad|", lsSeen)
+        Assert.Equal("Edit Note Pad|Call Jim back", lsSeen)
         Dim lsRtf As String = IO.File.ReadAllText(IO.Path.Combine(lsFolder, "Letter.DbN"))
         Assert.StartsWith("{\rtf", lsRtf)
         Assert.Contains("\b", lsRtf)
