@@ -211,6 +211,8 @@ Public Class NotePadHistoryTests
             Assert.Equal(" ", loMain.lvwFiles.Items(0).SubItems(5).Text)
         Else
             Assert.Equal(lsLeft, Stamps(lsFolder))
+            Dim loLeft As New BLL_History(lsFolder, "Letter.DbC", "PC1")
+            Assert.Equal(lsLeft, String.Join(",", Enumerable.Range(0, loLeft.TimestampCount).Select(Function(i) loLeft(i).MarkerUsersResponse(0).Substring(1))))
         End If
         Assert.False(loMain.IsHandleCreated)
     End Sub
