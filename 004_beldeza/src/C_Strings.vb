@@ -42,9 +42,12 @@ Namespace Global.tgs_strings
         End Function
 
         ''' <summary>
-        ''' Strips one trailing Character, which may be several characters long ("%^&").
+        ''' Strips one trailing Character, which may be several characters long ("%^&"). Nothing is
+        ''' taken as "", as Visual Basic's string functions take it (BLL_History passes an empty
+        ''' legacy insert response so).
         ''' </summary>
         Public Function RemoveTrailingChar(ByVal Text As String, ByVal Character As String) As String
+            If Text Is Nothing Then Return ""
             If Character.Length > 0 AndAlso Text.EndsWith(Character) Then
                 Return Text.Substring(0, Text.Length - Character.Length)
             End If

@@ -257,7 +257,7 @@ Public Class NotePadHistoryTests
     Public Sub History_LegacyFileIsConvertedAndShown()
         Dim lsFolder As String = NewLibrary()
         Dim lsLegacy As String = IO.Path.Combine(lsFolder, "Letter_PC1.DbH")
-        IO.File.WriteAllText(lsLegacy, String.Join(vbCrLf, {"header", "P20240130090000", "4P/%^&Customer%^&Old Jones%^&Mr Smith", "2450",
+        IO.File.WriteAllText(lsLegacy, String.Join(vbCrLf, {"header", "P20240130090000", "4P/%^&Customer%^&Old Jones%^&Mr Smith", "2450", "4I/%^&Empty%^&",
             "R20240131143000", "31Visit%^&x%^&Visits", "1Fan section%^&00100", "2470", "4F/%^&L 010", "4I/%^&Notes%^&one", "two"}) & vbCrLf)
         Dim loMain As F_MDIMain = Displayed(lsFolder)
 
@@ -265,6 +265,7 @@ Public Class NotePadHistoryTests
         Dim loHistory As New BLL_History(lsFolder, "Letter.DbC", "PC1")
         Assert.Equal("20240130090000,20240131143000", Stamps(lsFolder))
         Assert.Equal({450}, loHistory(0).Orphans)
+        Assert.Equal({""}, loHistory(0).InsertUsersResponse)
         With loHistory(1)
             Assert.Equal({"0", "3", "2"}, .HistoryType)
             Assert.Equal({470}, .Orphans)
