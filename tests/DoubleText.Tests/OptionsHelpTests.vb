@@ -85,6 +85,10 @@ Public Class OptionsHelpTests
         Dim loMain As New F_MDIMain
         loMain.mnuFile_SystemTray.PerformClick()
         Assert.False(loMain.Visible)
+        ' The tray menu as it stood while the window was up: its Minimize hides the window too.
+        loMain.cmnuSysTray_Restore.Text = "Minimize"
+        loMain.cmnuSysTray_Restore.PerformClick()
+        Assert.False(loMain.Visible)
         Raise(loMain.cmnuSysTray, "OnOpening", New System.ComponentModel.CancelEventArgs)
         Assert.Equal("Restore", loMain.cmnuSysTray_Restore.Text)
 
@@ -109,8 +113,10 @@ Public Class OptionsHelpTests
                 f.Close()
             End Sub)
         Dim loMain As New F_MDIMain
-        loMain.mnuHelp_UserGuide.PerformClick()
         loMain.mnuTools_Options.PerformClick()
+        loAnswer.Stop()
+        loAnswer = AnswerMessageBox("OK", loTexts)
+        loMain.mnuHelp_UserGuide.PerformClick()
         loAnswer.Stop()
         Assert.Equal(1, liOpen)
         Assert.Empty(loTexts)
