@@ -155,6 +155,7 @@ Public Class OptionsHelpTests
     Public Sub EnterActivationCode_IsRefusedAndTheEarlierCdmComesBack()
         UseSettings(NewFolder())
         Dim lsBase As String = New C_AppCodes().AppCommonPath & "Double Text"
+        IO.Directory.CreateDirectory(New C_AppCodes().AppCommonPath)
         Dim lsKept As String = NewFolder()
         For Each lsExt As String In {".CDM", ".oldCDM", ".BAK"}
             If IO.File.Exists(lsBase & lsExt) Then IO.File.Move(lsBase & lsExt, IO.Path.Combine(lsKept, lsExt))
