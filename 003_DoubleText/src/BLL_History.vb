@@ -298,9 +298,9 @@ Public Class BLL_History
                     Continue While
                 End If
 
-                If ltNewRow.StartsWith("2") = False Then
-                    atFields = loString.SplitMultiple(ltNewRow, "%^&", True)
-                End If
+                ' Every row is split, an orphan row too, so that its type is read from this row and
+                ' not from the previous row's fields.
+                atFields = loString.SplitMultiple(ltNewRow, "%^&", True)
 
                 ' The first character of the first field is the row type, and it is removed from
                 ' that field.
@@ -416,6 +416,11 @@ Public Class BLL_History
             End If
 
         End While
+
+        ' An insert in the last rows has no following row to store its response.
+        If lbInserts Then
+            loArray.AddStringToArray(moHistory_Responses.InsertUsersResponse, loString.RemoveTrailingChar(atFields(2), "%^&"))
+        End If
 
         ' Saves the last repeat, which has no following header to trigger it.
         If moHistory_Responses Is Nothing = False Then

@@ -34,13 +34,20 @@ Public Class MainWindowTests
     Private Const HISTORY As String =
         "<?xml version=""1.0""?>" & vbCrLf &
         "<C_History_File xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xmlns:xsd=""http://www.w3.org/2001/XMLSchema"">" &
-        "<TimeStamps><C_History_Timestamp><TimeStamp>20240131143000</TimeStamp></C_History_Timestamp></TimeStamps>" &
+        "<TimeStamps><C_History_Timestamp><TimeStamp>20240131143000</TimeStamp></C_History_Timestamp>" &
+        "<C_History_Timestamp><TimeStamp>20240201090500</TimeStamp></C_History_Timestamp></TimeStamps>" &
         "<RepeatResponses><C_History_Responses>" &
         "<HistoryType><string>0</string><string>1</string></HistoryType><HistoryIndex><int>0</int><int>0</int></HistoryIndex>" &
         "<BlockType><string>1</string></BlockType><BlockIteration><int>2</int></BlockIteration>" &
         "<BlockName><string>Extra</string></BlockName><BlockGroupName><string>Options</string></BlockGroupName>" &
         "<MarkerKey><string>P/</string></MarkerKey><MarkerPromptName><string>Customer</string></MarkerPromptName>" &
         "<MarkerUsersResponse><string>Mrs Jones</string></MarkerUsersResponse><MarkerDefaultResponse><string>Mr Smith</string></MarkerDefaultResponse>" &
+        "</C_History_Responses><C_History_Responses>" &
+        "<HistoryType><string>2</string><string>3</string></HistoryType><HistoryIndex><int>0</int><int>0</int></HistoryIndex>" &
+        "<InsertKey><string>I/</string></InsertKey><InsertPromptName><string>Notes</string></InsertPromptName>" &
+        "<InsertUsersResponse><string>line one%^&amp;line two</string></InsertUsersResponse>" &
+        "<SectionType><string>0</string></SectionType><SectionName><string>Fan section</string></SectionName>" &
+        "<SectionLineNumber><string>100</string></SectionLineNumber><SectionIncrement><string>10</string></SectionIncrement>" &
         "</C_History_Responses></RepeatResponses></C_History_File>"
 
     ''' <summary>
@@ -158,11 +165,15 @@ Public Class MainWindowTests
         Assert.Equal("Start", loRows(2).SubItems(3).Text)
         Assert.Equal("End", loRows(4).SubItems(3).Text)
         Assert.Contains("Hello note", loMain.rtbNotePad.Text)
-        Assert.Equal(1, loMain.cmbTimestamps.Items.Count)
-        Assert.Contains("at 2:30 PM", CStr(loMain.cmbTimestamps.Items(0)))
-        Dim lsHistory As String = loMain.rtbHistory.Text
-        For Each lsPart As String In {"Block Repeating", "Name: Extra", "Iteration: 2", "Group: Options", "Displayed Name: Customer", "Response: Mrs Jones", "Default: Mr Smith"}
-            Assert.Contains(lsPart, lsHistory)
+        Assert.Equal(2, loMain.cmbTimestamps.Items.Count)
+        Assert.Contains("at 9:05 AM", CStr(loMain.cmbTimestamps.Items(0)))
+        Assert.Contains("at 2:30 PM", CStr(loMain.cmbTimestamps.Items(1)))
+        For Each lsPart As String In {"Insert", "Displayed Name: Notes", "Response: >line one", "          >line two", "PPCL Section", "Type: Begin", "Name: Fan section", "Line Number: 100", "Increment: 10"}
+            Assert.Contains(lsPart, loMain.rtbHistory.Text)
+        Next
+        loMain.cmbTimestamps.SelectedIndex = 1
+        For Each lsPart As String In {"Block Repeating", "Name: Extra", "Iteration: 2", "Group: Options", "Prompt Required", "Displayed Name: Customer", "Response: Mrs Jones", "Default: Mr Smith"}
+            Assert.Contains(lsPart, loMain.rtbHistory.Text)
         Next
         Assert.True(loMain.btnEditLibraryFile.Enabled)
     End Sub
@@ -210,13 +221,15 @@ Public Class MainWindowTests
         Dim loMain As F_MDIMain = MainWithSelected("Letter", lsLibrary)
         IO.File.WriteAllText(IO.Path.Combine(lsLibrary, "Library Overview.DbO"), "{\rtf1\ansi Overview\par}")
         Dim lsCopy As String = NewFolder()
+        Dim lbOverview As Boolean
         WhenShown(Of F_CopyLibrary)(
             Sub(f)
-                Assert.True(f.chkOverview.Checked)
+                lbOverview = f.chkOverview.Checked
                 AnswerFolder(lsCopy)
                 f.tspOKButton.PerformClick()
             End Sub)
         loMain.mnuFile_CopyLibrary.PerformClick()
+        Assert.True(lbOverview)
 
         Assert.Equal({"Fan.DbC", "Letter.DbC", "Letter.DbN", "Library Overview.DbO"},
                      IO.Directory.GetFiles(lsCopy).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(t) t, StringComparer.Ordinal))
@@ -254,6 +267,124 @@ Public Class MainWindowTests
         Assert.Equal(2, loMain.lvwText.SelectedItems.Count)
         loMain.mnuView_UnselectText.PerformClick()
         Assert.Equal(0, loMain.lvwText.SelectedItems.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LibraryFile_LoadsTitleReminderRowsBlocksListsAndPrompts()
+        Dim lsFolder As String = NewFolder()
+        Dim lsPath As String = lsFolder & "\Letter.DbC"
+        IO.File.WriteAllText(lsPath, LETTER.Replace("Dear", "~@>RESHST<@~" & vbCrLf & "Dear"))
+        Dim loFile As New C_Library_File(lsPath, True, True)
+        Assert.True(loFile.ValidFile)
+        Assert.Equal({"Letter.DbC", lsFolder}, {loFile.Filename, loFile.LibraryPath})
+        Assert.Equal({"Service letter", "Sign it" & vbCrLf}, {loFile.Title, loFile.Reminder})
+        Assert.False(loFile.PPCLFile)
+        Assert.True(loFile.ResponseHistory)
+        Assert.Equal(9, loFile.RowCount)
+        Assert.Equal({"Dear ~@>P/Customer^^Mr Smith<@~,", "%^&", "~@>BB/Extra^^Options<@~"}, {loFile.FileRow(0), loFile.FileRow(1), loFile.FileRow(2)})
+        Assert.Equal({"@", "", "> Start", "", "< End"}, Enumerable.Range(0, 5).Select(Function(i) CStr(loFile.ListboxDatatable.Rows(i)(0))))
+        Assert.Equal(1, loFile.BlockCount)
+        Assert.Equal({"Extra", "Options"}, {loFile.BlockName(0), loFile.BlockGroup(0)})
+        Assert.Equal({3, 5}, {loFile.BlockStart(0), loFile.BlockEnd(0)})
+        Assert.Equal("Anna", loFile.LocalList("Techs")(0))
+        Assert.Equal(1, loFile.PromptCount)
+
+        ' Listing reads only the header.
+        Dim loListed As New C_Library_File(lsPath, False, False)
+        Assert.Equal({"Service letter", "Sign it" & vbCrLf}, {loListed.Title, loListed.Reminder})
+        Assert.True(loListed.HasReminder)
+    End Sub
+
+    <Fact>
+    Public Sub LibraryFile_PPCLHeaderNoBlocksNoHeaderAndWrongExtension()
+        Dim lsFolder As String = NewFolder()
+        IO.File.WriteAllText(lsFolder & "/Fan.DbC", FAN)
+        Dim loFan As New C_Library_File(lsFolder & "\Fan.DbC", True, True)
+        Assert.True(loFan.PPCLFile)
+        Assert.Equal(2, loFan.RowCount)
+        Assert.Equal(0, loFan.BlockCount)
+        Assert.False(loFan.DuplicateBlockNames)
+        Assert.Equal(1, loFan.PPCL_GOTO_LineNumbers)
+        Assert.Equal(470, loFan.PPCL_GOTO_OldLineNumber(0))
+
+        IO.File.WriteAllText(lsFolder & "/Plain.DbC", "Just text" & vbCrLf & "more")
+        Dim loPlain As New C_Library_File(lsFolder & "\Plain.DbC", True, True)
+        Assert.True(loPlain.ValidFile)
+        Assert.Equal(0, loPlain.RowCount)
+        Assert.Equal("", loPlain.Title)
+
+        IO.File.WriteAllText(lsFolder & "/Note.txt", LETTER)
+        Assert.False(New C_Library_File(lsFolder & "\Note.txt", True, True).ValidFile)
+        Assert.False(New C_Library_File(lsFolder & "\Gone.DbC", True, True).ValidFile)
+    End Sub
+
+    <Fact>
+    Public Sub LibraryFiles_ListsDbCFilesOfAnyCaseButNotHiddenOrOthers()
+        Dim lsFolder As String = NewFolder()
+        For Each lsName As String In {"Letter.DbC", "fan.dbc", "Notes.DbN", "Other.txt", ".Hidden.DbC"}
+            IO.File.WriteAllText(IO.Path.Combine(lsFolder, lsName), LETTER)
+        Next
+        Dim loFiles As New C_Library_Files(lsFolder, False)
+        Dim loNames As List(Of String) = Enumerable.Range(0, loFiles.Count).Select(Function(i) loFiles(i)).OrderBy(Function(n) n, StringComparer.Ordinal).ToList()
+        Assert.Equal({"Letter.DbC", "fan.dbc"}, loNames)
+        Dim lnLetter As Integer = Enumerable.Range(0, loFiles.Count).First(Function(i) loFiles(i) = "Letter.DbC")
+        Assert.Equal("Letter", loFiles.FileNameLessExtension(lnLetter))
+        Assert.Equal(lsFolder & "\Letter.DbC", loFiles.FilePath(lnLetter))
+        Assert.False(IO.File.Exists(IO.Path.Combine(lsFolder, "LibView_" & M_Common.gtComputerName & ".DbV")))
+    End Sub
+
+    <Fact>
+    Public Sub History_ReadsTheDbHiAndItsLibraryFileShowsIt()
+        Dim lsFolder As String = NewFolder()
+        IO.File.WriteAllText(lsFolder & "/Letter.DbC", LETTER)
+        IO.File.WriteAllText(lsFolder & "/Letter_PC1.DbHi", HISTORY)
+        Dim loHistory As New BLL_History(lsFolder, "Letter.DbC", "PC1")
+        Assert.False(loHistory.AnError)
+        Assert.Equal(2, loHistory.TimestampCount)
+        Assert.Equal("20240201090500", loHistory.Timestamp(1).TimeStamp)
+        Assert.Equal({"0", "1"}, loHistory(0).HistoryType)
+        Assert.Equal("Mrs Jones", loHistory(0).MarkerUsersResponse(0))
+        Assert.Equal("line one%^&line two", loHistory(1).InsertUsersResponse(0))
+        Assert.Null(loHistory(2))
+        Assert.True(New C_Library_File(lsFolder & "\Letter.DbC", False, False).HasHistoryFile("PC1"))
+        Assert.False(New BLL_History(lsFolder, "Letter.DbC", "PC2").AnError)
+
+        ' A history without repetitions is deleted and not flagged.
+        IO.File.WriteAllText(lsFolder & "/Letter_PC3.DbHi", "<?xml version=""1.0""?><C_History_File><TimeStamps /><RepeatResponses /></C_History_File>")
+        Assert.False(New C_Library_File(lsFolder & "\Letter.DbC", False, False).HasHistoryFile("PC3"))
+        Assert.False(IO.File.Exists(lsFolder & "/Letter_PC3.DbHi"))
+
+        ' A damaged history is reported.
+        IO.File.WriteAllText(lsFolder & "/Letter_PC4.DbHi", "not xml")
+        Assert.True(New BLL_History(lsFolder, "Letter.DbC", "PC4").AnError)
+    End Sub
+
+    <Fact>
+    Public Sub History_ConvertsALegacyDbHToDbHi()
+        Dim lsFolder As String = NewFolder()
+        IO.File.WriteAllText(lsFolder & "/Letter.DbC", LETTER)
+        IO.File.WriteAllText(lsFolder & "/Letter_PC1.DbH",
+            "P20240131143000" & vbCrLf & "27" & vbCrLf & "4P/%^&Customer%^&Mrs Jones%^&Mr Smith" & vbCrLf & "31Extra%^&x%^&Options" & vbCrLf &
+            "R20240201090500" & vbCrLf & "1Fan section%^&100" & vbCrLf & "4I/%^&Notes%^&line one" & vbCrLf & "line two" & vbCrLf)
+        Dim loHistory As New BLL_History(lsFolder, "Letter.DbC", "PC1")
+        Assert.False(loHistory.AnError, loHistory.ErrorMsg)
+        Assert.False(IO.File.Exists(lsFolder & "/Letter_PC1.DbH"))
+        Assert.True(IO.File.Exists(lsFolder & "/Letter_PC1.DbHi"))
+
+        loHistory = New BLL_History(lsFolder, "Letter.DbC", "PC1")
+        Assert.Equal(2, loHistory.TimestampCount)
+        Assert.Equal("20240131143000", loHistory.Timestamp(0).TimeStamp)
+        With loHistory(0)
+            Assert.Equal({7}, .Orphans)
+            Assert.Equal({"1", "0"}, .HistoryType)
+            Assert.Equal({"P/", "Customer", "Mrs Jones", "Mr Smith"}, {.MarkerKey(0), .MarkerPromptName(0), .MarkerUsersResponse(0), .MarkerDefaultResponse(0)})
+            Assert.Equal({"1", "Extra", "Options"}, {.BlockType(0), .BlockName(0), .BlockGroupName(0)})
+        End With
+        With loHistory(1)
+            Assert.Equal({"3", "2"}, .HistoryType)
+            Assert.Equal({"Fan section", "100"}, {.SectionName(0), .SectionLineNumber(0)})
+            Assert.Equal({"Notes", "line one%^&line two"}, {.InsertPromptName(0), .InsertUsersResponse(0)})
+        End With
     End Sub
 
 End Class
