@@ -118,13 +118,14 @@ Public Class MainWindowTests
         Dim lsSettings As String = NewFolder()
         Dim loMain As F_MDIMain = NewMain(lsSettings)
         Dim lsLibrary As String = NewLibrary()
+        IO.File.WriteAllText(IO.Path.Combine(lsLibrary, "Fan.DbN"), "{\rtf1\ansi Fan\par}")
         AnswerFolder(lsLibrary)
         loMain.mnuFile_BrowseLibrary.PerformClick()
 
         Assert.Equal(lsLibrary, loMain.txtLocalPath.Text)
         Assert.Contains("LtLibPth=" & lsLibrary, IO.File.ReadAllText(IO.Path.Combine(lsSettings, "dt_ini.txt")))
         Dim loRows As List(Of String) = loMain.lvwFiles.Items.Cast(Of ListViewItem).Select(AddressOf Cells).OrderBy(Function(s) s, StringComparer.Ordinal).ToList()
-        Assert.Equal({" | |Letter|Y|Y|Y", " |Y|Fan| | | "}, loRows)
+        Assert.Equal({" | |Letter|Y|Y|Y", " |Y|Fan| |Y| "}, loRows)
         Assert.False(loMain.IsHandleCreated)
     End Sub
 
