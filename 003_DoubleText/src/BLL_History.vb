@@ -298,14 +298,14 @@ Public Class BLL_History
                     Continue While
                 End If
 
-                ' The first character of the row is the row type. Orphan rows are not split; in
-                ' the others it is removed from the first field.
-                ltRowType = ltNewRow.Substring(0, 1)
+                ' Every row is split, an orphan row too, so that its type is read from this row and
+                ' not from the previous row's fields.
+                atFields = loString.SplitMultiple(ltNewRow, "%^&", True)
 
-                If ltRowType <> "2" Then
-                    atFields = loString.SplitMultiple(ltNewRow, "%^&", True)
-                    atFields(0) = atFields(0).Substring(1)
-                End If
+                ' The first character of the first field is the row type, and it is removed from
+                ' that field.
+                ltRowType = atFields(0).Substring(0, 1)
+                atFields(0) = atFields(0).Substring(1)
 
                 Select Case ltRowType
 
