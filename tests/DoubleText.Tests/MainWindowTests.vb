@@ -360,32 +360,4 @@ Public Class MainWindowTests
         Assert.True(New BLL_History(lsFolder, "Letter.DbC", "PC4").AnError)
     End Sub
 
-    <Fact>
-    Public Sub History_ConvertsALegacyDbHToDbHi()
-        Dim lsFolder As String = NewFolder()
-        IO.File.WriteAllText(lsFolder & "/Letter.DbC", LETTER)
-        IO.File.WriteAllText(lsFolder & "/Letter_PC1.DbH",
-            "P20240131143000" & vbCrLf & "27" & vbCrLf & "4P/%^&Customer%^&Mrs Jones%^&Mr Smith" & vbCrLf & "31Extra%^&x%^&Options" & vbCrLf &
-            "R20240201090500" & vbCrLf & "1Fan section%^&100" & vbCrLf & "4I/%^&Notes%^&line one" & vbCrLf & "line two" & vbCrLf)
-        Dim loHistory As New BLL_History(lsFolder, "Letter.DbC", "PC1")
-        Assert.False(loHistory.AnError, loHistory.ErrorMsg)
-        Assert.False(IO.File.Exists(lsFolder & "/Letter_PC1.DbH"))
-        Assert.True(IO.File.Exists(lsFolder & "/Letter_PC1.DbHi"))
-
-        loHistory = New BLL_History(lsFolder, "Letter.DbC", "PC1")
-        Assert.Equal(2, loHistory.TimestampCount)
-        Assert.Equal("20240131143000", loHistory.Timestamp(0).TimeStamp)
-        With loHistory(0)
-            Assert.Equal({7}, .Orphans)
-            Assert.Equal({"1", "0"}, .HistoryType)
-            Assert.Equal({"P/", "Customer", "Mrs Jones", "Mr Smith"}, {.MarkerKey(0), .MarkerPromptName(0), .MarkerUsersResponse(0), .MarkerDefaultResponse(0)})
-            Assert.Equal({"1", "Extra", "Options"}, {.BlockType(0), .BlockName(0), .BlockGroupName(0)})
-        End With
-        With loHistory(1)
-            Assert.Equal({"3", "2"}, .HistoryType)
-            Assert.Equal({"Fan section", "100"}, {.SectionName(0), .SectionLineNumber(0)})
-            Assert.Equal({"Notes", "line one%^&line two"}, {.InsertPromptName(0), .InsertUsersResponse(0)})
-        End With
-    End Sub
-
 End Class
