@@ -83,6 +83,10 @@ Public Class F_QuicBoard
     mbOKClicked = True
     Me.Close()
   End Sub
+  Private Sub tspOKButton_Click(sender As Object, e As EventArgs) Handles tspOKButton.Click
+    ' The callers read the displayed item through SelectedIndex when the dialog returns OK.
+    Me.DialogResult = DialogResult.OK
+  End Sub
   Private Sub tspDeleteButton_Click(sender As Object, e As EventArgs) Handles tspDeleteButton.Click
     DeleteItem()
   End Sub

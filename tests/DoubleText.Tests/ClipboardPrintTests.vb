@@ -1,0 +1,232 @@
+Imports Xunit
+Imports Double_Text
+
+''' <summary>
+''' Jobs 30 to 33: clearing and viewing the clipboard, the QuicBoard, and the print window's text,
+''' paging and saving. The main window is the default instance and never gets a handle.
+''' </summary>
+Public Class ClipboardPrintTests
+
+    Private Shared ReadOnly Property Main As F_MDIMain
+        Get
+            Return Double_Text.My.MyProject.Forms.F_MDIMain
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Arms the answer, runs the call, and stops the timer if the dialog never came.
+    ''' </summary>
+    Private Shared Sub Answered(ByVal Answer As Timer, ByVal Run As Action)
+        Run()
+        Answer.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the Mono save dialog titled Title with the file name Path.
+    ''' </summary>
+    Private Shared Function SaveAs(ByVal Title As String, ByVal Path As String) As Timer
+        Return WhenShown(Function(f) f.Text = Title,
+            Sub(f)
+                f.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "").Text = Path
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+            End Sub)
+    End Function
+
+    <Fact>
+    Public Sub ClipboardClearFromToolsMenuAsksFirst()
+        UseSettings(NewFolder())
+        Dim loTexts As New List(Of String)
+        Clipboard.SetText("keep me")
+        Answered(AnswerMessageBox("No", loTexts), Sub() Main.mnuTools_Clipboard_Clear.PerformClick())
+        Assert.Equal("keep me", Clipboard.GetText())
+        Answered(AnswerMessageBox("Yes", loTexts), Sub() Main.mnuTools_Clipboard_Clear.PerformClick())
+        Assert.False(Clipboard.ContainsText)
+        Assert.Equal({"Clear the Clipboard?", "Clear the Clipboard?"}, loTexts)
+        Assert.False(Main.IsHandleCreated)
+    End Sub
+
+    <Fact>
+    Public Sub ClipboardViewCopiesFromQuicBoardSavesEditsPastesAndClears()
+        Dim lsFolder As String = NewFolder()
+        UseSettings(lsFolder)
+        quicBoard.RemoveAll()
+        quicBoard.Add("from quicboard")
+        Clipboard.SetText("alpha")
+        Dim lsShown As String = "", lbSaveAtStart As Boolean = True, lsCopied As String = "", lsSaved As String = ""
+        Dim lsAfterClear As String = "x"
+        Answered(WhenShown(Of F_Clipboard)(
+            Sub(f)
+                lsShown = f.rtbClipboard.Text
+                lbSaveAtStart = f.tspUpdateClipboardButton.Enabled
+                f.tspCopyFromQuicBoardButton.PerformClick()
+                lsCopied = Clipboard.GetText() & "|" & f.rtbClipboard.Text
+                f.rtbClipboard.Text &= ", edited"
+                f.tspUpdateClipboardButton.PerformClick()
+                lsSaved = Clipboard.GetText()
+                f.tspPasteToQuicBoardButton.PerformClick()
+                AnswerMessageBox("Yes")
+                f.tspClearButton.PerformClick()
+                lsAfterClear = Clipboard.GetText() & "|" & f.rtbClipboard.Text
+                f.tspCloseButton.PerformClick()
+            End Sub), Sub() Main.mnuTools_Clipboard_View.PerformClick())
+        Assert.Equal("alpha", lsShown)
+        Assert.False(lbSaveAtStart)
+        Assert.Equal("from quicboard|from quicboard", lsCopied)
+        Assert.Equal("from quicboard, edited", lsSaved)
+        Assert.Equal(2, quicBoard.Count)
+        Assert.Equal("from quicboard, edited", quicBoard(1))
+        Assert.Equal("|", lsAfterClear)
+        Assert.Contains("ClpBdTop=", IO.File.ReadAllText(IO.Path.Combine(lsFolder, "dt_ini.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub QuicBoardMenuPastesPicksDeletesAndClears()
+        UseSettings(NewFolder())
+        quicBoard.RemoveAll()
+        Clipboard.SetText("one")
+        Main.mnuTools_QuicBoard_PasteFromClipboard.PerformClick()
+        Clipboard.SetText("two")
+        Main.mnuTools_QuicBoard_PasteFromClipboard.PerformClick()
+        Assert.Equal(2, quicBoard.Count)
+
+        ' Copy To Clipboard: the picker's OK hands the chosen item back.
+        Dim lsOffered As String = ""
+        Answered(WhenShown(Of F_QuicBoard)(
+            Sub(f)
+                lsOffered = f.lblNumberItems.Text & ":" & f.rtbText.Text
+                f.tspOKButton.PerformClick()
+                If f.Visible Then f.Close()
+            End Sub), Sub() Main.mnuTools_QuicBoard_CopyToClipboard.PerformClick())
+        Assert.Equal("2:one", lsOffered)
+        Assert.Equal("one", Clipboard.GetText())
+
+        ' View: pick item 2, delete it; closing the picker shows nothing.
+        Dim lsAfterDelete As String = ""
+        Answered(WhenShown(Of F_QuicBoard)(
+            Sub(f)
+                f.nudItem.Value = 2
+                lsOffered = f.rtbText.Text
+                AnswerMessageBox("Yes")
+                f.tspDeleteButton.PerformClick()
+                lsAfterDelete = f.lblNumberItems.Text & ":" & f.rtbText.Text
+                f.tspCloseButton.PerformClick()
+            End Sub), Sub() Main.mnuTools_QuicBoard_View.PerformClick())
+        Assert.Equal("two", lsOffered)
+        Assert.Equal("1:one", lsAfterDelete)
+        Assert.Equal(1, quicBoard.Count)
+
+        Dim loTexts As New List(Of String)
+        Answered(AnswerMessageBox("Yes", loTexts), Sub() Main.mnuTools_QuicBoard_Clear.PerformClick())
+        Assert.Equal(0, quicBoard.Count)
+        Answered(AnswerMessageBox("OK", loTexts), Sub() Main.mnuTools_QuicBoard_View.PerformClick())
+        Assert.Equal({"Clear all items from the QuicBoard?", "The QuicBoard is empty!"}, loTexts)
+        Assert.False(Main.IsHandleCreated)
+    End Sub
+
+    <Fact>
+    Public Sub PrintSourceIndentsATreeUnderACentredHeader()
+        Dim loTree As New TreeView
+        Dim loNorth As TreeNode = loTree.Nodes.Add("North")
+        loNorth.Nodes.Add("Room 101").Nodes.Add("Desk")
+        loNorth.Nodes.Add("Room 102")
+        loTree.Nodes.Add("South").Nodes.Add("Room 201")
+        Dim loSource As New C_Print_Source(loTree)
+        ' Mono's RichTextBox keeps CRLF, so the one-character trim leaves the last CR.
+        Assert.Equal("North" & vbCrLf & "    Room 101" & vbCrLf & "        Desk" & vbCrLf & "    Room 102" & vbCrLf &
+                     "South" & vbCrLf & "    Room 201", loSource.Text.Text.TrimEnd(ControlChars.Cr))
+
+        loSource.TreeviewIndent = 2
+        loSource.DoubleSpaceRootNodes = True
+        loSource.HeaderText = "Double Text Tree List" & vbCrLf & "3/4/2024 10:00" & vbCrLf
+        Dim loText As RichTextBox = loSource.Text
+        Assert.Equal("Double Text Tree List" & vbCrLf & "3/4/2024 10:00" & vbCrLf & vbCrLf & "North" & vbCrLf & "  Room 101" & vbCrLf &
+                     "    Desk" & vbCrLf & "  Room 102" & vbCrLf & vbCrLf & "South" & vbCrLf & "  Room 201",
+                     loText.Text.TrimEnd(ControlChars.Cr))
+        Dim laAlign As New List(Of String)
+        ' Mono also centres the line where the selection ends, the first body line; the rest stay left.
+        For Each liLine As Integer In {0, 1, 4}
+            loText.Select(loText.GetFirstCharIndexFromLine(liLine), 0)
+            laAlign.Add(loText.SelectionAlignment.ToString)
+        Next
+        Assert.Equal({"Center", "Center", "Left"}, laAlign)
+    End Sub
+
+    <Fact>
+    Public Sub PrintSourceTakesListsTextBoxesAndRichTextWithOrWithoutHeader()
+        Dim loList As New ListBox
+        loList.Items.AddRange({"one", "two", 3})
+        Dim loSource As New C_Print_Source(loList) With {.CenterHeaderText = False, .HeaderText = "Head"}
+        Dim loText As RichTextBox = loSource.Text
+        Assert.Equal("Head" & vbCrLf & "one" & vbCrLf & "two" & vbCrLf & "3", loText.Text)
+        loText.Select(0, 0)
+        Assert.Equal(HorizontalAlignment.Left, loText.SelectionAlignment)
+
+        Dim loExt As New dradeto.C_Listbox_Extension
+        Assert.Equal("", New C_Print_Source(loExt, loList.Font).Text.Text)
+        loExt.Add("Red", "1")
+        loExt.Add("Green", "2")
+        Assert.Equal("Red" & vbCrLf & "Green", New C_Print_Source(loExt, loList.Font).Text.Text)
+
+        Dim loBox As New TextBox With {.Multiline = True, .Text = "a" & vbCrLf & "b"}
+        Assert.Equal("a" & vbCrLf & "b", New C_Print_Source(loBox).Text.Text)
+        Assert.Equal("", New C_Print_Source().Text.Text)
+
+        Dim loRich As New RichTextBox With {.Text = "r1" & vbLf & "r2"}
+        loSource = New C_Print_Source(loRich) With {.HeaderText = "Clip"}
+        Assert.Same(loRich, loSource.Richtext_Box)
+        loText = loSource.Text
+        Assert.StartsWith("Clip" & vbCrLf & "r1" & vbLf & "r2", loText.Text)
+        loText.Select(0, 0)
+        Assert.Equal(HorizontalAlignment.Center, loText.SelectionAlignment)
+        Assert.Equal("r1" & vbLf & "r2", loRich.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PrintCtrlLaysALongTextOverPagesWithinTheMargins()
+        Dim lsText As New Text.StringBuilder
+        For i As Integer = 1 To 150
+            lsText.Append("Line " & i & " of a text long enough to wrap inside the margins of the printed page, word by word." & vbLf)
+            If i Mod 40 = 0 Then lsText.Append(vbLf & New String("x"c, 300) & vbLf)
+        Next
+        Dim loCtrl As New ExtendedRichTextBox.RichTextBoxPrintCtrl With {.Text = lsText.ToString}
+        Dim loMargins As New Rectangle(100, 100, 650, 900)
+        Dim loPages As New List(Of String)
+        Dim liFrom As Integer = 0
+        Do While liFrom < loCtrl.TextLength AndAlso loPages.Count < 50
+            Using loPage As New Bitmap(850, 1100), loGraphics As Graphics = Graphics.FromImage(loPage)
+                loGraphics.Clear(Color.White)
+                Dim liNext As Integer = loCtrl.Print(liFrom, loCtrl.TextLength,
+                    New Drawing.Printing.PrintPageEventArgs(loGraphics, loMargins, New Rectangle(0, 0, 850, 1100), Nothing))
+                loPages.Add(loCtrl.Text.Substring(liFrom, liNext - liFrom))
+                liFrom = liNext
+                Dim liInside As Integer = 0, liOutside As Integer = 0
+                For x As Integer = 0 To 849 Step 2
+                    For y As Integer = 0 To 1099 Step 2
+                        If loPage.GetPixel(x, y).R < 128 Then
+                            If loMargins.Contains(x, y) Then liInside += 1 Else liOutside += 1
+                        End If
+                    Next
+                Next
+                Assert.True(liInside > 0, "page " & loPages.Count & " is blank")
+                Assert.Equal(0, liOutside)
+            End Using
+        Loop
+        Assert.InRange(loPages.Count, 3, 49)
+        Assert.DoesNotContain("", loPages)
+        Assert.Equal(loCtrl.Text, String.Concat(loPages))
+    End Sub
+
+    <Fact>
+    Public Sub PrintWindowSavesRtfByItsNameAndPlainTextOtherwise()
+        Dim lsFolder As String = NewFolder()
+        Dim loWindow As New Print_Window
+        loWindow.rtbText.Text = "first" & vbLf & "second"
+        Dim lsRtf As String = IO.Path.Combine(lsFolder, "page.rtf")
+        Dim lsTxt As String = IO.Path.Combine(lsFolder, "page.txt")
+        Answered(SaveAs("Save Print Document", lsRtf), Sub() loWindow.tspSaveButton.PerformClick())
+        Answered(SaveAs("Save Print Document", lsTxt), Sub() loWindow.tspSaveButton.PerformClick())
+        Assert.StartsWith("{\rtf", IO.File.ReadAllText(lsRtf))
+        Assert.Equal("first" & vbLf & "second", IO.File.ReadAllText(lsTxt))
+    End Sub
+
+End Class
