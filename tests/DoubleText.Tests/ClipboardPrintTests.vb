@@ -199,16 +199,24 @@ Public Class ClipboardPrintTests
                     New Drawing.Printing.PrintPageEventArgs(loGraphics, loMargins, New Rectangle(0, 0, 850, 1100), Nothing))
                 loPages.Add(loCtrl.Text.Substring(liFrom, liNext - liFrom))
                 liFrom = liNext
-                Dim liInside As Integer = 0, liOutside As Integer = 0
-                For x As Integer = 0 To 849 Step 2
-                    For y As Integer = 0 To 1099 Step 2
-                        If loPage.GetPixel(x, y).R < 128 Then
-                            If loMargins.Contains(x, y) Then liInside += 1 Else liOutside += 1
-                        End If
+                ' The page shows just the range it reports: the same text drawn plainly in the
+                ' margins gives the same picture.
+                Using loSame As New Bitmap(850, 1100), loPlain As Graphics = Graphics.FromImage(loSame)
+                    loPlain.Clear(Color.White)
+                    loPlain.DrawString(loPages.Last, loCtrl.Font, Brushes.Black, loMargins)
+                    Dim liInside As Integer = 0, liOutside As Integer = 0, liDiffer As Integer = 0
+                    For x As Integer = 0 To 849
+                        For y As Integer = 0 To 1099
+                            If loPage.GetPixel(x, y) <> loSame.GetPixel(x, y) Then liDiffer += 1
+                            If x Mod 2 = 0 AndAlso y Mod 2 = 0 AndAlso loPage.GetPixel(x, y).R < 128 Then
+                                If loMargins.Contains(x, y) Then liInside += 1 Else liOutside += 1
+                            End If
+                        Next
                     Next
-                Next
-                Assert.True(liInside > 0, "page " & loPages.Count & " is blank")
-                Assert.Equal(0, liOutside)
+                    Assert.True(liInside > 0, "page " & loPages.Count & " is blank")
+                    Assert.Equal(0, liOutside)
+                    Assert.Equal(0, liDiffer)
+                End Using
             End Using
         Loop
         Assert.InRange(loPages.Count, 3, 49)
