@@ -76,6 +76,7 @@ Public Class TreeListTests
                         Steps(f)
                     Catch ex As Exception
                         moError = ex
+                        AnswerMessageBox("Yes")
                     Finally
                         If f.Visible Then f.Close()
                     End Try
@@ -91,6 +92,26 @@ Public Class TreeListTests
     ''' </summary>
     Private Shared Sub Activated(ByVal Form As Form)
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Right-clicks report line Index in the filter wizard, which makes it the working line.
+    ''' </summary>
+    Private Shared Sub RightClickLine(ByVal Wizard As F_Filter_Wizard, ByVal Index As Integer)
+        Dim loAt As Point = Wizard.rtbText.GetPositionFromCharIndex(Wizard.rtbText.GetFirstCharIndexFromLine(Index))
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Wizard.rtbText,
+            {New MouseEventArgs(MouseButtons.Right, 1, loAt.X + 2, loAt.Y + 2, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next InputBox (a plain form with one text box) with Text and OK.
+    ''' </summary>
+    Private Shared Sub AnswerInputBox(ByVal Text As String)
+        WhenShown(Function(f) f.GetType Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox).Any,
+            Sub(f)
+                f.Controls.OfType(Of TextBox).Single.Text = Text
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+            End Sub)
     End Sub
 
     Private Shared Function Node(ByVal Tree As TreeView, ByVal Text As String) As TreeNode
@@ -136,6 +157,157 @@ Public Class TreeListTests
         Assert.Equal(2, lnOtherRoots)
         Assert.Equal("Blue", Clipboard.GetText)
         Assert.Equal(lsOther, AppINIValues.PathToViewTreelist)
+    End Sub
+
+    <Fact>
+    Public Sub FilterWizard_BuildsSavesAndReopensOutlineAndLineByLineFilters()
+        Dim lsFolder As String = NewFolder()
+        UseSettings(lsFolder)
+        Dim lsReport As String = Write(lsFolder, "r.txt", Report)
+        Dim lsOutline As String = IO.Path.Combine(lsFolder, "o.DbF"), lsLines As String = IO.Path.Combine(lsFolder, "l.DbF")
+        Dim lsMoved As String = "", lsReopened As String = ""
+        Dim loMain As New F_MDIMain
+        AnswerFileDialogs(lsReport, lsOutline, lsLines, lsOutline)
+        Dim loDriver As New Driver(Of F_Filter_Wizard)(
+            Sub(f)
+                Dim Caption = Sub(Start As Integer, Length As Integer)
+                                  f.rtbLine.Select(Start, Length)
+                                  f.tspFilter_Add.PerformClick()
+                                  f.lvwCaptions.Items(f.lvwCaptions.Items.Count - 1).Selected = True
+                              End Sub
+                f.tspOpen_Report.PerformClick()
+                RightClickLine(f, 0)
+                Caption(0, 9)
+                RightClickLine(f, 1)
+                Caption(2, 4)
+                f.tspFilter_Indent.PerformClick()
+                f.tspFilter_Indent.PerformClick()
+                f.tspFilter_Indent.PerformClick()
+                f.tspFilter_Outdent.PerformClick()
+                Caption(12, 4)
+                f.tspFilter_Up.PerformClick()
+                lsMoved = String.Join("|", f.lvwCaptions.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                f.tspFilter_Down.PerformClick()
+                f.tspFilter_Delete.PerformClick()
+                f.tspFilter_Save_Save.PerformClick()
+
+                f.tabFilters.SelectedIndex = 1
+                RightClickLine(f, 0)
+                f.tspFilter_Add.PerformClick()
+                f.rtbLine.Select(0, 9)
+                f.cmnuLine_LineID_Find.PerformClick()
+                f.rtbLine.Select(10, 5)
+                f.cmnuLine_Extract_GetFrom_Position.PerformClick()
+                f.chkEndOfLine.Checked = True
+                f.btnOK.PerformClick()
+                RightClickLine(f, 1)
+                f.tspFilter_Add.PerformClick()
+                f.rtbLine.Select(2, 4)
+                f.cmnuLine_LineID_Position.PerformClick()
+                f.rtbLine.Select(2, 4)
+                f.cmnuLine_LineID_Find.PerformClick()
+                f.rdoGetFromString.Checked = True
+                f.cmnuLine_Extract_GetFrom_String.PerformClick()
+                f.rtbLine.Select(12, 4)
+                f.cmnuLine_Extract_To_String.PerformClick()
+                f.rdoToStringExclude.Checked = True
+                f.rdo1stChild.Checked = True
+                f.btnOK.PerformClick()
+                f.tspFilter_Save_SaveAs.PerformClick()
+
+                f.tspOpen_Filter.PerformClick()
+                lsReopened = f.tabFilters.SelectedIndex & "|" & f.lblFilterPath.Text & "|" & f.lvwCaptions.Items(1).Text
+                f.tspCloseButton.PerformClick()
+            End Sub)
+        loMain.mnuTools_FilterWizard.PerformClick()
+        loDriver.Check()
+        Assert.Equal("Building:|Temp|  Room", lsMoved)
+        Assert.Equal({"~~~DOUBLETEXT/FILTER", "~~~OUTLINE", "Building:", "  Room"}, IO.File.ReadAllLines(lsOutline))
+        Assert.Equal({"~~~DOUBLETEXT/FILTER", "~~~LINEBYLINE", "1%^&Building:%^&11%^&EOL%^&Parent",
+                      "3%^&Room%^&Room(Inc)%^&Temp(Exc)%^&1st"}, IO.File.ReadAllLines(lsLines))
+        Assert.Equal("0|" & lsOutline & "|  Room", lsReopened)
+    End Sub
+
+    <Fact>
+    Public Sub BuildTreeList_ExtractsEditsImportsAppendsAndSavesATreeList()
+        Dim lsFolder As String = NewFolder()
+        UseSettings(lsFolder)
+        Dim lsReport As String = Write(lsFolder, "r.txt", Report)
+        Dim lsLines As String = Filter(lsFolder, "LINEBYLINE", "1%^&Building:%^&11%^&EOL%^&Parent", "3%^&Room%^&3%^&10%^&1st")
+        Dim lsOutline As String = Filter(lsFolder, "OUTLINE", "Building:")
+        Dim lsImport As String = Write(lsFolder, "Colours.DbT", " %^& %^&1_Red%^&Red" & vbCrLf & " %^& %^&2_Blue%^&Blue" & vbCrLf)
+        Dim lsSaved As String = IO.Path.Combine(lsFolder, "Rooms.DbT")
+        Dim lsEdited As String = ""
+        Dim loMain As New F_MDIMain
+        AnswerFileDialogs(lsReport, lsLines, lsImport, lsOutline, lsSaved)
+        Dim loDriver As New Driver(Of F_Build_Treelist)(
+            Sub(f)
+                Dim Pick = Sub(Text As String) f.tvwTree.SelectedNode = Node(f.tvwTree, Text)
+                f.tspOpen_Report.PerformClick()
+                f.tspOpen_Filter.PerformClick()
+                f.tspExtract_New.PerformClick()
+                Pick("Room 101")
+                AnswerInputBox("Lab")
+                f.cmnuTree_Edit.PerformClick()
+                lsEdited = f.tvwTree.SelectedNode.Text
+                f.cmnuTree_RestoreOriginal.PerformClick()
+                Pick("South")
+                AnswerInputBox("South wing")
+                f.cmnuTree_Edit.PerformClick()
+                AnswerInputBox("West")
+                f.cmnuTree_Add_ParentNode_Below.PerformClick()
+                WhenShown(Of F_Build_Treelist_Add)(Sub(a)
+                                                       a.txtChildNodes.Text = "Room 301" & vbCrLf & " " & vbCrLf & "Room 302"
+                                                       a.tspOKButton.PerformClick()
+                                                   End Sub)
+                f.cmnuTree_Add_ChildNodes.PerformClick()
+                Pick("Room 102")
+                AnswerMessageBox("OK")
+                f.cmnuTree_Remove_SelectedNode.PerformClick()
+                Pick("North")
+                f.cmnuTree_Import_Append.PerformClick()
+                f.tspOpen_Filter.PerformClick()
+                f.tspInclude.SelectedIndex = 0
+                Pick("West")
+                f.tspExtract_Append.PerformClick()
+                f.tspSaveButton.PerformClick()
+            End Sub)
+        loMain.mnuTools_BuildTreeList.PerformClick()
+        loDriver.Check()
+        Assert.Equal("Lab", lsEdited)
+        Assert.Equal({" %^& %^&2_North%^&North", "2_North%^&4%^&12_Red%^&Red", "2_North%^&4%^&13_Blue%^&Blue",
+                      "2_North%^&4%^&4_Room 101%^&Room 101", " %^& %^&6_South%^&South wing", "6_South%^&4%^&8_Room 201%^&Room 201",
+                      " %^& %^&9_West%^&West", "9_West%^&4%^&15_Building: North%^&Building: North",
+                      "9_West%^&4%^&16_Building: South%^&Building: South", "9_West%^&4%^&10_Room 301%^&Room 301",
+                      "9_West%^&4%^&11_Room 302%^&Room 302"}, IO.File.ReadAllLines(lsSaved))
+    End Sub
+
+    <Fact>
+    Public Sub BuildTreeList_SavesATreeOfRootsAsAPublicList()
+        Dim lsFolder As String = NewFolder()
+        UseSettings(lsFolder)
+        Dim lsList As String = IO.Path.Combine(lsFolder, "Buildings.DbC")
+        Dim lsQuestion As New List(Of String)
+        AnswerFileDialogs(Write(lsFolder, "r.txt", Report), Filter(lsFolder, "OUTLINE", "Building:"), lsList)
+        Dim loDriver As New Driver(Of F_Build_Treelist)(
+            Sub(f)
+                f.tspOpen_Report.PerformClick()
+                f.tspOpen_Filter.PerformClick()
+                f.tspExtract_New.PerformClick()
+                AnswerMessageBox("Yes", lsQuestion)
+                WhenShown(Of F_Wizard_List_Create)(Sub(w)
+                                                       w.txtListName.Text = "Buildings"
+                                                       w.tspOKButton.PerformClick()
+                                                   End Sub)
+                f.tspSaveButton.PerformClick()
+            End Sub)
+        Using loForm As New F_Build_Treelist
+            loForm.ShowDialog()
+        End Using
+        loDriver.Check()
+        Assert.Equal("Save as a Public List instead of a Tree List?", lsQuestion.Single)
+        Assert.Equal({"~~~DOUBLETEXT", "~~~CCTITLE: Buildings", "~@>LB/Buildings<@~", "~@>LI/North<@~", "~@>LI/South<@~", "~@>LE/<@~"},
+                     IO.File.ReadAllLines(lsList))
     End Sub
 
 #End Region
