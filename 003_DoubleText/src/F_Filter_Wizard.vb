@@ -1496,6 +1496,9 @@ Public Class F_Filter_Wizard
 
                 End If
 
+                mtCurrentLineByLinePath = SavePath
+                lblFilterPath.Text = SavePath
+
             End With
 
         Else
@@ -1592,6 +1595,9 @@ Public Class F_Filter_Wizard
                     Exit Sub
 
                 End If
+
+                mtCurrentOutlinePath = SavePath
+                lblFilterPath.Text = SavePath
 
             End With
 

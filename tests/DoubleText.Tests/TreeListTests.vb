@@ -165,7 +165,7 @@ Public Class TreeListTests
         UseSettings(lsFolder)
         Dim lsReport As String = Write(lsFolder, "r.txt", Report)
         Dim lsOutline As String = IO.Path.Combine(lsFolder, "o.DbF"), lsLines As String = IO.Path.Combine(lsFolder, "l.DbF")
-        Dim lsMoved As String = "", lsReopened As String = ""
+        Dim lsMoved As String = "", lsReopened As String = "", lsSavedTo As String = ""
         Dim loMain As New F_MDIMain
         AnswerFileDialogs(lsReport, lsOutline, lsLines, lsOutline)
         Dim loDriver As New Driver(Of F_Filter_Wizard)(
@@ -190,6 +190,7 @@ Public Class TreeListTests
                 f.tspFilter_Down.PerformClick()
                 f.tspFilter_Delete.PerformClick()
                 f.tspFilter_Save_Save.PerformClick()
+                lsSavedTo = f.lblFilterPath.Text
 
                 f.tabFilters.SelectedIndex = 1
                 RightClickLine(f, 0)
@@ -214,6 +215,7 @@ Public Class TreeListTests
                 f.rdo1stChild.Checked = True
                 f.btnOK.PerformClick()
                 f.tspFilter_Save_SaveAs.PerformClick()
+                lsSavedTo &= "|" & f.lblFilterPath.Text
 
                 f.tspOpen_Filter.PerformClick()
                 lsReopened = f.tabFilters.SelectedIndex & "|" & f.lblFilterPath.Text & "|" & f.lvwCaptions.Items(1).Text
@@ -225,6 +227,7 @@ Public Class TreeListTests
         Assert.Equal({"~~~DOUBLETEXT/FILTER", "~~~OUTLINE", "Building:", "  Room"}, IO.File.ReadAllLines(lsOutline))
         Assert.Equal({"~~~DOUBLETEXT/FILTER", "~~~LINEBYLINE", "1%^&Building:%^&11%^&EOL%^&Parent",
                       "3%^&Room%^&Room(Inc)%^&Temp(Exc)%^&1st"}, IO.File.ReadAllLines(lsLines))
+        Assert.Equal(lsOutline & "|" & lsLines, lsSavedTo)
         Assert.Equal("0|" & lsOutline & "|  Room", lsReopened)
     End Sub
 
@@ -308,6 +311,99 @@ Public Class TreeListTests
         Assert.Equal("Save as a Public List instead of a Tree List?", lsQuestion.Single)
         Assert.Equal({"~~~DOUBLETEXT", "~~~CCTITLE: Buildings", "~@>LB/Buildings<@~", "~@>LI/North<@~", "~@>LI/South<@~", "~@>LE/<@~"},
                      IO.File.ReadAllLines(lsList))
+    End Sub
+
+#End Region
+
+#Region "Rules"
+
+    <Fact>
+    Public Sub Extract_OutlineCaptionsMatchFromColumnOneWithOrWithoutCaptionText()
+        Dim lsFilter As String = Filter(NewFolder(), "OUTLINE", "Building:", "  Room")
+        Assert.Equal({" %^& %^&2_North%^&North", "2_North%^&4%^&4_101  Temp 21.5%^&101  Temp 21.5",
+                      "2_North%^&4%^&5_102  Temp 22.0%^&102  Temp 22.0", " %^& %^&6_South%^&South",
+                      "6_South%^&4%^&8_201  Temp 20.1%^&201  Temp 20.1"}, Extract(Report & "Room 999" & vbCrLf, lsFilter))
+        Assert.Equal({" %^& %^&2_Building: North%^&Building: North", "2_Building: North%^&4%^&4_Room 101  Temp 21.5%^&Room 101  Temp 21.5"},
+                     Extract(Report, lsFilter, True).Take(2))
+    End Sub
+
+    <Fact>
+    Public Sub Extract_LineByLineGetsPositionsAndStringsWithEachQualifier()
+        Dim lsFilter As String = Filter(NewFolder(), "LINEBYLINE", "1%^&A1%^&4%^&8%^&Parent", "1%^&A2%^&4%^&EOL%^&Parent",
+            "1%^&A3%^&Name:(Inc)%^&;(Inc)%^&Parent", "1%^&A4%^&Name:(Exc)%^&;(Exc)%^&Parent",
+            "1%^&A5%^&Name:(Fm3)%^&; Age(Fm3)%^&Parent", "1%^&A6%^&Name:(Inc)%^&EOL%^&Parent",
+            "1%^&A7%^&Name:(Inc)%^&#(Inc)%^&Parent", "1%^&A8%^&4%^&99%^&Parent")
+        Dim lsReport As String = String.Join(vbCrLf, Enumerable.Range(1, 8).Select(Function(i) "A" & i & " Name: Smith; Age: 40"))
+        Assert.Equal({"Name:", "Name: Smith; Age: 40", "Name: Smith;", " Smith", "me: Smith; A", "Name: Smith; Age: 40",
+                      "** Get From and To Positions out of range"},
+                     Extract(lsReport, lsFilter).Select(Function(r) r.Split({"%^&"}, StringSplitOptions.None)(3)))
+    End Sub
+
+    <Fact>
+    Public Sub Extract_LineByLineLevelsOneTimeParentAndLineIdAtAPosition()
+        Dim lsFilter As String = Filter(NewFolder(), "LINEBYLINE", "1%^&Report%^&1%^&EOL%^&OTP",
+            "1%^&Building:%^&11%^&EOL%^&1st", "3%^&Room%^&3%^&10%^&2nd", "5%^&Sensor%^&5%^&EOL%^&3rd")
+        Dim lsReport As String = "Report 2024" & vbCrLf & "Building: North" & vbCrLf & "  Room 101  Temp 21.5" & vbCrLf &
+            "    Sensor A" & vbCrLf & "Report 2024" & vbCrLf & "Building: South" & vbCrLf & "  Room 201" & vbCrLf & "    Room 555" & vbCrLf
+        Assert.Equal({" %^& %^&2_Report 2024%^&Report 2024", "2_Report 2024%^&4%^&4_North%^&North",
+                      "4_North%^&4%^&6_Room 101%^&Room 101", "6_Room 101%^&4%^&8_Sensor A%^&Sensor A",
+                      "2_Report 2024%^&4%^&9_South%^&South", "9_South%^&4%^&11_Room 201%^&Room 201"}, Extract(lsReport, lsFilter))
+    End Sub
+
+    <Fact>
+    Public Sub FilterFile_NormalisesLevelsAndRefusesBadFilters()
+        Dim lsFolder As String = NewFolder()
+        Dim loFilter As New C_Filter_File(Filter(lsFolder, "OUTLINE", "A", "    D", "  B", "       G"))
+        Assert.True(loFilter.ValidFilter AndAlso loFilter.HasParentNode)
+        Assert.Equal({0, 2, 1, 3}, Enumerable.Range(0, 4).Select(Function(i) loFilter.RowNodeLevel(i)))
+        Assert.Equal(3, loFilter.HighestNodeLevel)
+
+        Dim loTexts As New List(Of String)
+        AnswerMessageBox("OK", loTexts)
+        Assert.False(New C_Filter_File(Write(lsFolder, "x.DbF", "~~~DOUBLETEXT" & vbCrLf & "~~~OUTLINE" & vbCrLf & "A")).ValidFilter)
+        AnswerMessageBox("OK", loTexts)
+        Assert.False(New C_Filter_File(Write(lsFolder, "y.DbF", "~~~DOUBLETEXT/FILTER" & vbCrLf & "~~~TREE" & vbCrLf & "A")).ValidFilter)
+        AnswerMessageBox("OK", loTexts)
+        AnswerMessageBox("OK", loTexts)
+        Assert.Null(Extract(Report, Filter(lsFolder, "LINEBYLINE", "1%^&Building:%^&11%^&EOL%^&Parent", "3%^&Room%^&3%^&1st")))
+        AnswerMessageBox("OK", loTexts)
+        Assert.Null(Extract(Report, Filter(lsFolder, "OUTLINE", "  Room", "Building:")))
+        Assert.Equal({"Not a Double Text Filter file", "Not a valid Double Text Filter file", "Filter record not valid", "Filter error",
+                      "The report extract filter does not include at least one parent node"}, loTexts)
+    End Sub
+
+    <Fact>
+    Public Sub TreeListRecord_ParsesAndRebuildsRootAndChildRows()
+        Dim loRecord As New C_TreeList_Record
+        loRecord.ParseNodeRecord(" %^& %^&12_a_b%^&Text")
+        Assert.True(loRecord.IsRootNode)
+        Assert.Equal({-1, 12}, {loRecord.ParentNumber, loRecord.NodeNumber})
+        Assert.Equal(" %^& %^&12_a_b%^&Text", loRecord.ParentNode)
+        loRecord.ParseNodeRecord("12_a_b%^&x%^&13_c%^&C")
+        Assert.False(loRecord.IsRootNode)
+        Assert.Equal({12, 13}, {loRecord.ParentNumber, loRecord.NodeNumber})
+        loRecord.SetParentNumber(3)
+        loRecord.SetNodeNumber(20)
+        Assert.Equal("3_a_b%^&4%^&20_c%^&C", loRecord.ChildNode)
+        loRecord.ParseNodeRecord("1_a%^&4%^&2_b")
+        Assert.True(loRecord.ParseError)
+        Assert.Equal("", loRecord.NodeKey)
+    End Sub
+
+    <Fact>
+    Public Sub TreeList_RenumbersFromAStartNumberAndStopsAtAnOrphanOrABadRow()
+        Dim lsFolder As String = NewFolder()
+        Dim loTree As New TreeView
+        Dim loList As New C_TreeList(loTree, Write(lsFolder, "a.DbT", Rooms.Replace("Room 102%^&Room 102", "Room 102%^&Room " & Chr(12) & "2" & Chr(12))), "", "", 10)
+        Assert.False(loList.AnError)
+        Assert.Equal({" %^& %^&11_North%^&North", "11_North%^&4%^&12_Room 101%^&Room 101"}, loList.TreeNodes.Take(2))
+        Assert.Equal("Room ""2""", loTree.Nodes(0).Nodes(1).Text)
+        Assert.Equal("3_Room 102", loTree.Nodes(0).Nodes(1).Tag)
+
+        loList = New C_TreeList(loTree, Write(lsFolder, "b.DbT", " %^& %^&1_A%^&A" & vbCrLf & "9_X%^&4%^&2_B%^&B" & vbCrLf & " %^& %^&3_C%^&C"))
+        Assert.Equal({"Treeview error", "1"}, {loList.ErrorMsg, loTree.Nodes.Count.ToString})
+        loList = New C_TreeList(loTree, {" %^& %^&1_A%^&A", "1_A%^&4%^&2_B"})
+        Assert.Equal({"Tree list file corrupt", "1"}, {loList.ErrorMsg, loTree.Nodes.Count.ToString})
     End Sub
 
 #End Region
