@@ -190,7 +190,6 @@ Public Class TreeListTests
                 f.tspFilter_Down.PerformClick()
                 f.tspFilter_Delete.PerformClick()
                 f.tspFilter_Save_Save.PerformClick()
-                lsSavedTo = f.lblFilterPath.Text
 
                 f.tabFilters.SelectedIndex = 1
                 RightClickLine(f, 0)
@@ -215,6 +214,9 @@ Public Class TreeListTests
                 f.rdo1stChild.Checked = True
                 f.btnOK.PerformClick()
                 f.tspFilter_Save_SaveAs.PerformClick()
+                f.tabFilters.SelectedIndex = 0
+                lsSavedTo = f.lblFilterPath.Text
+                f.tabFilters.SelectedIndex = 1
                 lsSavedTo &= "|" & f.lblFilterPath.Text
 
                 f.tspOpen_Filter.PerformClick()
