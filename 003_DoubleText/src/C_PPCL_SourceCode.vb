@@ -65,6 +65,7 @@ Public Class C_PPCL_SourceCode
         Dim aLineNumbers() As Integer
         Dim aCodeLines() As String
         Dim lIndex As Int32 = 0
+        Dim lCodeLine As Int32 = 0
         Dim cTab As Char = ControlChars.Tab
         Dim bHasPPCL_CodeLineNumbers As Boolean = False
         Dim lOffset As Int32 = 0
@@ -110,7 +111,9 @@ Public Class C_PPCL_SourceCode
                         tAppendLine &= vbNewLine
                     End If
                     moRTBText.AppendText(tAppendLine)
-                    aLineNumbers(iPos) = CInt(tSourceLine.Substring(0, 5))
+                    ' Indexed by code line, not source line, because short lines are skipped.
+                    aLineNumbers(lCodeLine) = CInt(tSourceLine.Substring(0, 5))
+                    lCodeLine += 1
                 Else
                     ' One nonconforming line discards everything appended so far and leaves
                     ' ValidCode False.
@@ -176,9 +179,15 @@ Public Class C_PPCL_SourceCode
                 lOffset = CInt(tCurrentLineNo)
                 For iPos3 = 0 To aLineNumbers.GetUpperBound(0)
                     If lOffset = aLineNumbers(iPos3) Then
+                        ' A target renumbered by an earlier GOTO keeps that number.
+                        aCodeLines = moRTBText.Lines
+                        If Not aCodeLines(iPos3).StartsWith("00010") Then
+                            moRTBText.SelectedText = CInt(aCodeLines(iPos3).Substring(0, 5)).ToString
+                            Exit For
+                        End If
                         ' Replaces the number after GOTO. Then it rewrites the first five
                         ' characters of the target line with the same new number, padded to
-                        ' five digits. The target line is found by its index in the source.
+                        ' five digits. The target line is found by its index among the code lines.
                         moRTBText.SelectedText = (iNewLineNumber).ToString
                         aCodeLines = moRTBText.Lines
                         aCodeLines(iPos3) = (iNewLineNumber).ToString.PadLeft(5, "0"c) & aCodeLines(iPos3).Substring(5)

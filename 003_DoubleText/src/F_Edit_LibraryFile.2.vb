@@ -663,10 +663,11 @@ Get_Library_File:
             cmnuEdit_Replace.Enabled = Tr
       End Select
 
-      ' Properties is offered only when the selection has the marker highlight colour. This
-      ' depends on HiliteMarkers having coloured the text.
-      Select Case rtbText.SelectionColor
-         Case M_Common.clrMarkerHilite
+      ' Properties is offered only when the selection has the marker highlight colour, compared by
+      ' value, since the box may return it unnamed. This depends on HiliteMarkers having coloured
+      ' the text.
+      Select Case rtbText.SelectionColor.ToArgb
+         Case M_Common.clrMarkerHilite.ToArgb
             cmnuEdit_Properties.Enabled = True
          Case Else
             cmnuEdit_Properties.Enabled = False

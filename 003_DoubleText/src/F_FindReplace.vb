@@ -63,6 +63,8 @@ Public Class F_FindReplace
     With moRTB
       .SelectedText = txtReplaceWith.Text
     End With
+    ' The next search starts after the replacement, so a shorter one skips no match.
+    miEndIndex = miStartIndex + txtReplaceWith.Text.Length
     FindNext()
     txtFind.Focus()
   End Sub

@@ -435,7 +435,7 @@ Public Class F_Wizard_Prompt
 
                 .SubItems(0).Text = oMarker.KeyName
                 .SubItems.Add(oMarker.mtMarkerFields(0))
-                .SubItems.Add(oMarker.mtMarkerFields(1))
+                .SubItems.Add(oMarker.MarkerField(1))
                 .Group = lvwExistingMarkers.Groups(tKey)
 
               End With
