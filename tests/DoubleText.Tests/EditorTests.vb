@@ -240,8 +240,9 @@ Public Class EditorTests
         Dim lsFolder As String = NewFolder()
         UseSettings(lsFolder)
         Dim loEdit As F_Edit_LibraryFile = OpenEditor(lsFolder)
-        Pick(loEdit.mnuMarkers_PPCL, loEdit.mnuMarkers_PPCL_Section)
+        loEdit.mnuMarkers_PPCL.ShowDropDown()
         Assert.False(loEdit.mnuMarkers_PPCL_Section.Enabled)
+        loEdit.mnuMarkers_PPCL.HideDropDown()
         loEdit.chkPPCLFile.Checked = True
         WhenShown(Of F_Wizard_PPCL_Section)(
             Sub(f)
