@@ -24,12 +24,12 @@ Namespace Global.tgs_folders_and_files
         ''' DefaultExt may be given as ".DbC" or "*.txt".
         ''' </summary>
         Public Function BrowseForFile(ByVal DefaultExt As String, ByVal Filter As String, _
-                                      ByVal DefaultFileName As String, ByRef FilePath As String) As Boolean
+                                      ByVal Title As String, ByRef FilePath As String) As Boolean
             Using loDialog As New OpenFileDialog
                 With loDialog
                     .DefaultExt = DefaultExt.TrimStart("*"c, "."c)
                     .Filter = Filter
-                    .FileName = DefaultFileName
+                    .Title = Title
                     .CheckFileExists = True
                     If .ShowDialog() <> DialogResult.OK Then Return False
                     FilePath = .FileName

@@ -276,7 +276,7 @@ Public Class EditorTests
         IO.File.WriteAllText(lsFile, "line one" & vbLf & "line two")
         Dim loEdit As F_Edit_LibraryFile = OpenEditor(lsFolder)
         loEdit.rtbText.Text = "old"
-        WhenShown(Function(f) f.Text = "Open",
+        WhenShown(Function(f) f.Text = "Text File",
             Sub(f)
                 Dim loAll As New List(Of Control)
                 Dim loQueue As New Queue(Of Control)(f.Controls.Cast(Of Control))
