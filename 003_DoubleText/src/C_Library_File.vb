@@ -764,7 +764,7 @@ Partial Public Class C_Library_File
                                 Dim TmpPrompt As New C_Marker_Prompt
                                 TmpPrompt.ResponseType = M_Enums.ResponseType.Required
                                 TmpPrompt.DisplayedName = Marker.mtMarkerFields(0)
-                                TmpPrompt.DefaultValue = Marker.mtMarkerFields(1)
+                                TmpPrompt.DefaultValue = Marker(1)
                                 moPrompts.Add(TmpPrompt)
                                 TmpPrompt = Nothing
                             End If
@@ -776,7 +776,7 @@ Partial Public Class C_Library_File
                                 Dim TmpPrompt As New C_Marker_Prompt
                                 TmpPrompt.ResponseType = M_Enums.ResponseType.Optional
                                 TmpPrompt.DisplayedName = Marker.mtMarkerFields(0)
-                                TmpPrompt.DefaultValue = Marker.mtMarkerFields(1)
+                                TmpPrompt.DefaultValue = Marker(1)
                                 moPrompts.Add(TmpPrompt)
                                 TmpPrompt = Nothing
                             End If
