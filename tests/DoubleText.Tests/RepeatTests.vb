@@ -33,6 +33,25 @@ Public Class RepeatTests
         Return Text.Replace(vbCrLf, "|").Replace(vbCr, "|").Replace(vbLf, "|")
     End Function
 
+    ''' <summary>
+    ''' Answers Mono's open or save dialog of that title with the file Path.
+    ''' </summary>
+    Private Shared Function AnswerFileDialog(ByVal Title As String, ByVal Path As String) As Timer
+        Return WhenShown(Function(f) f.Text = Title,
+            Sub(f)
+                Dim loAll As New List(Of Control)
+                Dim loAdd As Action(Of Control) = Sub(c)
+                                                       loAll.Add(c)
+                                                       For Each loChild As Control In c.Controls
+                                                           loAdd(loChild)
+                                                       Next
+                                                   End Sub
+                loAdd(f)
+                loAll.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path
+                loAll.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+            End Sub)
+    End Function
+
     <Fact>
     Public Sub Repeat_MenuAsksThePromptAndCopiesTheText()
         Dim lsFolder As String = NewFolder()
@@ -50,6 +69,25 @@ Public Class RepeatTests
         Assert.Equal("Dear Ann,||Bye Ann|", Lines(Clipboard.GetText))
         Assert.Equal(1, loMain.cmbTimestamps.Items.Count)
         Assert.Contains("Ann", loMain.rtbHistory.Text)
+    End Sub
+
+    <Fact>
+    Public Sub RepeatToFile_SavesTheTextAndPutsTheClipboardBack()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder)
+        Library(lsFolder, "Note.DbC", "~~~DOUBLETEXT", "Note for ~@>PO/Name<@~", "End")
+        Clipboard.SetText("before")
+        Dim loMain As New F_MDIMain
+        loMain.txtLocalPath.Text = lsFolder
+        SelectFile(loMain, 0)
+        WhenShown(Of F_Prompt)(Sub(f)
+                                   f.txtResponse.Text = "Bob"
+                                   f.tspOKButton.PerformClick()
+                                   AnswerFileDialog("Repeat To File", IO.Path.Combine(lsFolder, "out.txt"))
+                               End Sub)
+        loMain.mnuFile_RepeatToFile.PerformClick()
+        Assert.Equal("Note for Bob|End|", Lines(IO.File.ReadAllText(IO.Path.Combine(lsFolder, "out.txt"))))
+        Assert.Equal("before", Clipboard.GetText)
     End Sub
 
 End Class
