@@ -904,6 +904,9 @@ Partial Public Class C_Library_File
             ' File exists and ends in .DbC
 
             ' verify path, filename, and return values
+            ' A path from a file dialog or a folder scan carries the host's separator ("/" under
+            ' Mono), so it is turned into the "\" form that the program builds and splits.
+            LibraryPath = LibraryPath.Replace(IO.Path.DirectorySeparatorChar, "\"c)
             mtFilename = FilenameFromPath(LibraryPath, "\")
             mtLibraryPath = FolderFromPath(LibraryPath, "\")
 

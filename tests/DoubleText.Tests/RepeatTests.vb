@@ -52,6 +52,27 @@ Public Class RepeatTests
             End Sub)
     End Function
 
+    ''' <summary>
+    ''' Repeats the library file as the main window does (the path joined with "\") and returns the
+    ''' clipboard, which is "unchanged" when the run copies nothing.
+    ''' </summary>
+    Private Shared Function Repeat(ByVal Folder As String, ByVal Name As String) As String
+        Clipboard.SetText("unchanged")
+        Dim loFile As New C_Library_File(Folder & "\" & Name, True, True)
+        Dim loRepeater As New BLL_Repeater(loFile)
+        loRepeater.LibraryFolder = Folder
+        loRepeater.Repeat()
+        Return Lines(Clipboard.GetText)
+    End Function
+
+    ''' <summary>
+    ''' Xvfb has no window manager to activate a new window, and the tree list fills itself when
+    ''' activated: this raises its Activated event as the window manager would.
+    ''' </summary>
+    Private Shared Sub Activate(ByVal Window As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub Repeat_MenuAsksThePromptAndCopiesTheText()
         Dim lsFolder As String = NewFolder()
@@ -88,6 +109,41 @@ Public Class RepeatTests
         loMain.mnuFile_RepeatToFile.PerformClick()
         Assert.Equal("Note for Bob|End|", Lines(IO.File.ReadAllText(IO.Path.Combine(lsFolder, "out.txt"))))
         Assert.Equal("before", Clipboard.GetText)
+    End Sub
+
+    <Fact>
+    Public Sub Prompt_TakesItsAnswerFromLocalPublicAndTreeListsAndKeepsTheRecentLists()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder)
+        Library(lsFolder, "Ask.DbC", "~~~DOUBLETEXT", "Room: ~@>P/Room<@~", "~@>LB/Techs<@~", "~@>LI/Anna<@~", "~@>LE/<@~")
+        Dim lsColours As String = Library(lsFolder, "Colours.DbC", "~~~DOUBLETEXT", "~@>LB/Colours<@~", "~@>LI/Red<@~", "~@>LI/Green<@~", "~@>LE/<@~")
+        Dim lsTree As String = Library(lsFolder, "Rooms.DbT", " %^& %^&1_North%^&North", "1_North%^&4%^&2_Room 101%^&Room 101")
+        WhenShown(Of F_Prompt)(
+            Sub(f)
+                f.tspLocalListsComboBox.SelectedIndex = 1
+                AnswerFileDialog("Open", lsColours)
+                WhenShown(Of F_List)(Sub(l)
+                                         l.lstList.SelectedIndex = 1
+                                         l.tspOKButton.PerformClick()
+                                     End Sub)
+                f.tspPublicList_New.PerformClick()
+                AnswerFileDialog("Open", lsTree)
+                WhenShown(Of F_TreeList)(Sub(t)
+                              Activate(t)
+                              With t
+                                  .tvwList.SelectedNode = .tvwList.Nodes(0).Nodes(0)
+                                  .tspOKButton.PerformClick()
+                              End With
+                          End Sub)
+                f.tspTreeList_New.PerformClick()
+                f.tspOKButton.PerformClick()
+            End Sub)
+        Assert.Equal("Room: AnnaGreenRoom 101|", Repeat(lsFolder, "Ask.DbC"))
+        UseSettings(lsFolder)
+        Assert.Equal({lsColours}, AppINIValues.PreviousPublicLists)
+        Assert.Equal({"Green"}, AppINIValues.PreviousPublicListTexts)
+        Assert.Equal({lsTree}, AppINIValues.PreviousTreeLists)
+        Assert.Equal({"Room 101"}, AppINIValues.PreviousTreelistTexts)
     End Sub
 
 End Class
