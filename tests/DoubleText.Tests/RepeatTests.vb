@@ -146,4 +146,75 @@ Public Class RepeatTests
         Assert.Equal({"Room 101"}, AppINIValues.PreviousTreelistTexts)
     End Sub
 
+    Private Shared Function DbV(ByVal Folder As String) As String
+        Return IO.Path.Combine(Folder, "LibView_" & M_Common.gtComputerName & ".DbV")
+    End Function
+
+    Private Shared Function Listed(ByVal View As F_LibView) As String
+        Return String.Join(",", View.lstLibraryFiles.Items.Cast(Of Object).Select(Function(i) View.lstLibraryFiles.GetItemText(i)))
+    End Function
+
+    <Fact>
+    Public Sub LibView_ListsTheLibraryInItsOrderAndRepeatsTheFileClicked()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder, "LibVwTop=120", "LibVwLft=130", "LibVwSFi=False")
+        Library(lsFolder, "A.DbC", "~~~DOUBLETEXT", "~~~CCTITLE: Alpha", "Alpha text")
+        Library(lsFolder, "B.DbC", "~~~DOUBLETEXT", "~~~CCTITLE: Beta", "Beta ~@>P/Who<@~")
+        IO.File.WriteAllLines(DbV(lsFolder), {"B.DbC", "A.DbC"})
+        Using loView As New F_LibView
+            loView.LibraryPath = lsFolder
+            loView.Show()
+            Assert.Equal("Beta,Alpha", Listed(loView))
+            Assert.Equal(New Drawing.Point(130, 120), loView.Location)
+            Clipboard.SetText("unchanged")
+            WhenShown(Of F_Prompt)(Sub(f)
+                                       f.txtResponse.Text = "Ann"
+                                       f.tspOKButton.PerformClick()
+                                   End Sub)
+            loView.lstLibraryFiles.SelectedIndex = 0
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loView.lstLibraryFiles, {EventArgs.Empty})
+            Assert.Equal("Beta Ann|", Lines(Clipboard.GetText))
+            Assert.True(loView.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LibView_CustomisedOrderIsSavedAndReadBack()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder, "LibVwSFi=True")
+        Library(lsFolder, "B.DbC", "~~~DOUBLETEXT", "b")
+        Library(lsFolder, "A.DbC", "~~~DOUBLETEXT", "a")
+        IO.File.WriteAllLines(DbV(lsFolder), {"B.DbC", "A.DbC"})
+        Library(lsFolder, "C.DbC", "~~~DOUBLETEXT", "c")
+        Using loView As New F_LibView
+            loView.LibraryPath = lsFolder
+            loView.Show()
+            Assert.Equal("B,A", Listed(loView))
+            loView.tspArrowButton.PerformClick()
+            WhenShown(Of F_LibView_Add)(Sub(f)
+                                            f.lstFiles.SetItemChecked(0, True)
+                                            f.tspOKButton.PerformClick()
+                                        End Sub)
+            loView.btnAdd.PerformClick()
+            Assert.Equal("B,A,C", Listed(loView))
+            Assert.Equal({"B.DbC", "A.DbC", "C.DbC"}, IO.File.ReadAllLines(DbV(lsFolder)))
+            loView.lstLibraryFiles.SelectedIndex = 2
+            loView.btnUp.PerformClick()
+            Assert.Equal("B,C,A", Listed(loView))
+            loView.btnDown.PerformClick()
+            Assert.Equal({"B.DbC", "A.DbC", "C.DbC"}, IO.File.ReadAllLines(DbV(lsFolder)))
+            loView.btnSort.PerformClick()
+            Assert.Equal("A,B,C", Listed(loView))
+            loView.lstLibraryFiles.SelectedIndex = 1
+            loView.btnRemove.PerformClick()
+            Assert.Equal("A,C", Listed(loView))
+        End Using
+        Assert.Equal({"A.DbC", "C.DbC"}, IO.File.ReadAllLines(DbV(lsFolder)))
+        Using loView As New F_LibView
+            loView.LibraryPath = lsFolder
+            loView.Show()
+            Assert.Equal("A,C", Listed(loView))
+        End Using
+    End Sub
+
 End Class
