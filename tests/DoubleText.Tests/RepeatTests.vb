@@ -58,7 +58,7 @@ Public Class RepeatTests
     ''' </summary>
     Private Shared Function Repeat(ByVal Folder As String, ByVal Name As String) As String
         Clipboard.SetText("unchanged")
-        Dim loFile As New C_Library_File(Folder & "\" & Name, True, True)
+        Dim loFile As New C_Library_File(Folder & "\" & Name, True, Not Name.StartsWith("PPCL"))
         Dim loRepeater As New BLL_Repeater(loFile)
         loRepeater.LibraryFolder = Folder
         loRepeater.Repeat()
@@ -72,6 +72,46 @@ Public Class RepeatTests
     Private Shared Sub Activate(ByVal Window As Form)
         GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' Answers the modal windows in the order they open, one step each.
+    ''' </summary>
+    Private Shared Sub Answers(ParamArray Steps() As Action(Of Form))
+        Dim loDone As New List(Of Form)
+        Dim liNext As Integer = 0
+        Dim loTimer As New Timer With {.Interval = 50}
+        AddHandler loTimer.Tick,
+            Sub()
+                Dim loForm As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not loDone.Contains(f))
+                If loForm Is Nothing Then Exit Sub
+                loDone.Add(loForm)
+                liNext += 1
+                If liNext >= Steps.Length Then loTimer.Stop()
+                Steps(liNext - 1)(loForm)
+            End Sub
+        loTimer.Start()
+    End Sub
+
+    Private Shared Function Prompt(ByVal Text As String) As Action(Of Form)
+        Return Sub(f)
+                   CType(f, F_Prompt).txtResponse.Text = Text
+                   CType(f, F_Prompt).tspOKButton.PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function Pick(ByVal Index As Integer) As Action(Of Form)
+        Return Sub(f)
+                   CType(f, F_List).lstList.SelectedIndex = Index
+                   CType(f, F_List).tspOKButton.PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function Button(ByVal Text As String, Optional ByVal Texts As List(Of String) = Nothing) As Action(Of Form)
+        Return Sub(f)
+                   If Texts IsNot Nothing Then Texts.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                   f.Controls.OfType(Of Windows.Forms.Button).First(Function(b) b.Text = Text).PerformClick()
+               End Sub
+    End Function
 
     <Fact>
     Public Sub Repeat_MenuAsksThePromptAndCopiesTheText()
@@ -215,6 +255,97 @@ Public Class RepeatTests
             loView.Show()
             Assert.Equal("A,C", Listed(loView))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Repeat_EachMarkerKindGivesItsOutput()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder)
+        Library(lsFolder, "Colours.DbC", "~~~DOUBLETEXT", "~@>LB/Colours<@~", "~@>LI/Red<@~", "~@>LI/Green<@~", "~@>LE/<@~")
+        Library(lsFolder, "Rooms.DbT", " %^& %^&1_North%^&North", "1_North%^&4%^&2_Room 101%^&Room 101")
+        Library(lsFolder, "All.DbC", "~~~DOUBLETEXT", "~@>MM/<@~", "Check the", "%^&", "valves", "~@>ME/<@~", "| a comment",
+                "Name: ~@>PO/Name<@~.", "Pins: ~@>PR/Pins^^,<@~", "~@>F/L0005<@~~@>P/Num<@~ and ~@>P/Num<@~",
+                "~@>FP/R*004<@~~@>PO/Code<@~ ~@>P/Num<@~~@>FE/<@~ ~@>P/Num<@~", "Tech: ~@>LL/Techs^^Technician<@~",
+                "Colour: ~@>LP/..\Colours.DbC^^Colour<@~", "Room: ~@>LT/..\Rooms.DbT<@~", "Note: ~@>I/Note<@~ dropped",
+                "On ~@>DATE<@~ ~@>WEEKDAY<@~", "~@>LB/Techs<@~", "~@>LI/Anna<@~", "~@>LI/Bob<@~", "~@>LE/<@~")
+        Dim loTexts As New List(Of String)
+        Answers(Button("OK", loTexts),
+                Sub(f) CType(f, F_Prompt).tspCancelButton.PerformClick(),
+                Sub(f)
+                    CType(f, F_RepeatingPrompt).txtResponse.Text = "1" & vbCrLf & "2"
+                    CType(f, F_RepeatingPrompt).tspOKButton.PerformClick()
+                End Sub,
+                Prompt("42"), Prompt("abcdef"), Pick(1), Pick(1),
+                Sub(f)
+                    Activate(f)
+                    CType(f, F_TreeList).tvwList.SelectedNode = CType(f, F_TreeList).tvwList.Nodes(0).Nodes(0)
+                    CType(f, F_TreeList).tspOKButton.PerformClick()
+                End Sub,
+                Sub(f)
+                    CType(f, F_Insert).txtResponse.Text = "one" & vbCrLf & "two"
+                    CType(f, F_Insert).tspOKButton.PerformClick()
+                End Sub)
+        Dim ldNow As Date = Now
+        Assert.Equal("Name: .|Pins: 1,2|00042 and 42|abcd 42** 42|Tech: Bob|Colour: Green|Room: Room 101|Note: one|Note: two|On " &
+                     ldNow.ToString("M/d/yyyy ", Globalization.CultureInfo.InvariantCulture) & ldNow.ToString("dddd", Globalization.CultureInfo.InvariantCulture) & "|",
+                     Repeat(lsFolder, "All.DbC"))
+        Assert.Equal({"Check the" & vbCrLf & "valves"}, loTexts)
+    End Sub
+
+    <Fact>
+    Public Sub Repeat_OnlyChosenBlocksAreOutputAndARepeatingBlockAsksAgain()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder, "RespHist=True")
+        Library(lsFolder, "Blocks.DbC", "~~~DOUBLETEXT", "Start", "~@>BB/Intro^^Opening<@~", "Intro text", "~@>BE/<@~",
+                "~@>BB/Extra^^Opening<@~", "Extra text", "~@>BE/<@~", "~@>RB/Visit^^Visits<@~", "Visit ~@>P/Day<@~", "~@>BE/<@~", "End")
+        Answers(Sub(f)
+                    For Each loItem As ListViewItem In CType(f, F_BlocksToInclude).lvwBlocks.Items
+                        loItem.Checked = loItem.SubItems(1).Text <> "Extra"
+                    Next
+                    CType(f, F_BlocksToInclude).tspOKButton.PerformClick()
+                End Sub,
+                Prompt("Mon"), Button("Yes"), Prompt("Tue"), Button("No"))
+        Assert.Equal("Start|Intro text|Visit Mon|Visit Tue|End|", Repeat(lsFolder, "Blocks.DbC"))
+        Dim loHistory As New BLL_History(lsFolder, "Blocks.DbC", M_Common.gtComputerName)
+        Assert.Equal({"Intro", "Visit", "Visit"}, loHistory(0).BlockName)
+        Assert.Equal({"Opening", "Visits", "Visits"}, loHistory(0).BlockGroupName)
+        Assert.Equal({"Mon", "Tue"}, loHistory(0).MarkerUsersResponse)
+    End Sub
+
+    <Fact>
+    Public Sub Repeat_PPCLLinesAreRenumberedAndGotosFollow()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder)
+        Library(lsFolder, "PPCL Fan.DbC", "~~~DOUBLETEXT/PPCL", "~~~CCTITLE: Fan control", "~@>CB/001000010Fan section<@~",
+                "00010 C  FAN ~@>P/Fan^^SF1<@~ START/STOP", "00450 IF(~@>P/Fan<@~.EQ.ON) THEN GOTO 00470", "00460 ON(~@>P/Fan<@~)",
+                "00470 C  END", "~@>CE/<@~", "00500 GOTO 00450")
+        Answers(Prompt("SF1"))
+        Assert.Equal("00100" & vbTab & "C  FAN SF1 START/STOP|00110" & vbTab & "IF(SF1.EQ.ON) THEN GOTO 130|00120" & vbTab & "ON(SF1)|" &
+                     "00130" & vbTab & "C  END|00010" & vbTab & "GOTO 110|", Repeat(lsFolder, "PPCL Fan.DbC"))
+    End Sub
+
+    <Fact>
+    Public Sub Repeat_LongLinesAreSplitInTheMaximumLineLengthDialog()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder)
+        Library(lsFolder, "Long.DbC", "~~~DOUBLETEXT", "~@>G/010<@~", "short", "a longer line", "~@>GE/<@~", "no limit after the end")
+        Answers(Sub(f)
+                    Assert.Equal("a longer line", CType(f, F_MaxLineLength).rtbText.Text)
+                    CType(f, F_MaxLineLength).rtbText.Text = "a longer" & vbLf & "line"
+                    CType(f, F_MaxLineLength).tspOKButton.PerformClick()
+                End Sub)
+        Assert.Equal("short|a longer|line|no limit after the end|", Repeat(lsFolder, "Long.DbC"))
+    End Sub
+
+    <Fact>
+    Public Sub Repeat_CancelledRequiredPromptOrLineLengthCopiesNothing()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder)
+        Library(lsFolder, "Ask.DbC", "~~~DOUBLETEXT", "First", "Dear ~@>P/Customer<@~", "~@>G/005<@~", "too long")
+        Answers(Sub(f) CType(f, F_Prompt).tspCancelButton.PerformClick())
+        Assert.Equal("unchanged", Repeat(lsFolder, "Ask.DbC"))
+        Answers(Prompt("Ann"), Sub(f) CType(f, F_MaxLineLength).tspCancelButton.PerformClick())
+        Assert.Equal("unchanged", Repeat(lsFolder, "Ask.DbC"))
     End Sub
 
 End Class
