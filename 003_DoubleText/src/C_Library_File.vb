@@ -764,7 +764,11 @@ Partial Public Class C_Library_File
                                 Dim TmpPrompt As New C_Marker_Prompt
                                 TmpPrompt.ResponseType = M_Enums.ResponseType.Required
                                 TmpPrompt.DisplayedName = Marker.mtMarkerFields(0)
+<<<<<<< ours
                                 TmpPrompt.DefaultValue = Marker.MarkerField(1)
+=======
+                                TmpPrompt.DefaultValue = Marker(1)
+>>>>>>> theirs
                                 moPrompts.Add(TmpPrompt)
                                 TmpPrompt = Nothing
                             End If
@@ -776,7 +780,11 @@ Partial Public Class C_Library_File
                                 Dim TmpPrompt As New C_Marker_Prompt
                                 TmpPrompt.ResponseType = M_Enums.ResponseType.Optional
                                 TmpPrompt.DisplayedName = Marker.mtMarkerFields(0)
+<<<<<<< ours
                                 TmpPrompt.DefaultValue = Marker.MarkerField(1)
+=======
+                                TmpPrompt.DefaultValue = Marker(1)
+>>>>>>> theirs
                                 moPrompts.Add(TmpPrompt)
                                 TmpPrompt = Nothing
                             End If
@@ -904,6 +912,9 @@ Partial Public Class C_Library_File
             ' File exists and ends in .DbC
 
             ' verify path, filename, and return values
+            ' A path from a file dialog or a folder scan carries the host's separator ("/" under
+            ' Mono), so it is turned into the "\" form that the program builds and splits.
+            LibraryPath = LibraryPath.Replace(IO.Path.DirectorySeparatorChar, "\"c)
             mtFilename = FilenameFromPath(LibraryPath, "\")
             mtLibraryPath = FolderFromPath(LibraryPath, "\")
 
