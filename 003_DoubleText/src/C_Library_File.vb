@@ -764,11 +764,7 @@ Partial Public Class C_Library_File
                                 Dim TmpPrompt As New C_Marker_Prompt
                                 TmpPrompt.ResponseType = M_Enums.ResponseType.Required
                                 TmpPrompt.DisplayedName = Marker.mtMarkerFields(0)
-<<<<<<< ours
                                 TmpPrompt.DefaultValue = Marker.MarkerField(1)
-=======
-                                TmpPrompt.DefaultValue = Marker(1)
->>>>>>> theirs
                                 moPrompts.Add(TmpPrompt)
                                 TmpPrompt = Nothing
                             End If
@@ -780,11 +776,7 @@ Partial Public Class C_Library_File
                                 Dim TmpPrompt As New C_Marker_Prompt
                                 TmpPrompt.ResponseType = M_Enums.ResponseType.Optional
                                 TmpPrompt.DisplayedName = Marker.mtMarkerFields(0)
-<<<<<<< ours
                                 TmpPrompt.DefaultValue = Marker.MarkerField(1)
-=======
-                                TmpPrompt.DefaultValue = Marker(1)
->>>>>>> theirs
                                 moPrompts.Add(TmpPrompt)
                                 TmpPrompt = Nothing
                             End If
