@@ -224,17 +224,118 @@ Public Class ClipboardPrintTests
         Assert.Equal(loCtrl.Text, String.Concat(loPages))
     End Sub
 
+    ''' <summary>
+    ''' A window manager activates a window it shows, and the print window fills in its text then;
+    ''' Xvfb has none, so the test does it.
+    ''' </summary>
+    Private Shared Sub Activate(ByVal Window As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Answers the visible Mono dialog titled Title: Fill may set it up, then OK is clicked.
+    ''' </summary>
+    Private Shared Function AnswerOK(ByVal Title As String, Optional ByVal Fill As Action(Of Form) = Nothing) As Timer
+        Return WhenShown(Function(f) f.Visible AndAlso f.Text = Title,
+            Sub(f)
+                If Fill IsNot Nothing Then Fill(f)
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+            End Sub)
+    End Function
+
     <Fact>
-    Public Sub PrintWindowSavesRtfByItsNameAndPlainTextOtherwise()
+    Public Sub OverviewWindowShowsItsTextAndPreviewsEveryPage()
         Dim lsFolder As String = NewFolder()
-        Dim loWindow As New Print_Window
-        loWindow.rtbText.Text = "first" & vbLf & "second"
+        UseSettings(lsFolder)
+        Dim lsPath As String = IO.Path.Combine(lsFolder, "Guide.DbO")
+        IO.File.WriteAllText(lsPath, "{\rtf1\ansi Guide\par " & String.Concat(Enumerable.Range(1, 150).Select(Function(i) "Step " & i & " of the guide\par ")) & "}")
+        Using loOwner As New Form
+            loOwner.Show()
+            M_Common.FloatOverview(lsPath, loOwner)
+            Dim loWindow As Print_Window = Application.OpenForms.OfType(Of Print_Window).Single
+            Activate(loWindow)
+            Assert.Equal("Overview", loWindow.Text)
+            Assert.StartsWith("Guide" & vbLf & "Step 1 of the guide" & vbLf, loWindow.rtbText.Text)
+            Assert.Contains("Step 150 of the guide", loWindow.rtbText.Text)
+            Dim loMore As New List(Of Boolean)
+            AddHandler loWindow.moPrintDocument.PrintPage, Sub(s, e) loMore.Add(e.HasMorePages)
+            Dim lsPreview As String = ""
+            Answered(WhenShown(Of PrintPreviewDialog)(
+                Sub(f)
+                    lsPreview = f.Document.DocumentName
+                    f.Close()
+                End Sub), Sub() loWindow.tspPreviewButton.PerformClick())
+            Assert.Equal("Double Text Overview", lsPreview)
+            ' Every page is laid out: each but the last asks for another.
+            Assert.InRange(loMore.Count, 3, 20)
+            Assert.Equal(Enumerable.Range(1, loMore.Count).Select(Function(i) i < loMore.Count), loMore)
+            loWindow.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClipboardPrintsWithItsHeaderThroughThePdfQueue()
+        UseSettings(NewFolder())
+        Clipboard.SetText("Pump 4 serviced" & vbLf & "Valve 2 replaced")
+        Dim lsPdfFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim ldStart As DateTime = DateTime.Now.AddSeconds(-1)
+        Dim lsShown As String = "", lsPrinter As String = ""
+        Answered(WhenShown(Of F_Clipboard)(
+            Sub(f)
+                WhenShown(Function(g) g.Text = "Print Clipboard", Sub(g)
+                                                                      g.Controls.OfType(Of TextBox).Single.Text = "Job 7"
+                                                                      g.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                                                  End Sub)
+                WhenShown(Of Print_Window)(
+                    Sub(w)
+                        Activate(w)
+                        lsShown = w.Text & "|" & w.rtbText.Text
+                        AnswerOK("Print", Sub(d) lsPrinter = d.Controls.OfType(Of GroupBox).First(Function(g) g.Text = "Printer").Controls.OfType(Of ComboBox).Single.Text)
+                        w.tspPrint.PerformClick()
+                        w.tspCloseButton.PerformClick()
+                    End Sub)
+                f.tspPrintWindowButton.PerformClick()
+                f.tspCloseButton.PerformClick()
+            End Sub), Sub() Main.mnuTools_Clipboard_View.PerformClick())
+        Assert.StartsWith("Double Text Clipboard|Double Text Clipboard" & vbLf & "Job 7" & vbLf & DateTime.Now.ToString("M/d/yyyy") & " ", lsShown)
+        Assert.EndsWith(vbLf & vbLf & "Pump 4 serviced" & vbLf & "Valve 2 replaced", lsShown.TrimEnd(ControlChars.Cr, ControlChars.Lf))
+        Assert.Equal("PDF", lsPrinter)
+        ' The PDF queue writes the printout into the user's PDF folder.
+        Dim lsPdf As String = Nothing
+        For liTry As Integer = 1 To 100
+            If IO.Directory.Exists(lsPdfFolder) Then lsPdf = IO.Directory.GetFiles(lsPdfFolder, "*.pdf").FirstOrDefault(Function(p) IO.File.GetLastWriteTime(p) >= ldStart)
+            If lsPdf IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.NotNull(lsPdf)
+        Assert.StartsWith("%PDF", IO.File.ReadAllText(lsPdf))
+    End Sub
+
+    <Fact>
+    Public Sub QuicBoardViewShowsTheItemTakesPageSetupAndSaves()
+        Dim lsFolder As String = NewFolder()
+        UseSettings(lsFolder)
+        quicBoard.RemoveAll()
+        quicBoard.Add("first" & vbLf & "second")
         Dim lsRtf As String = IO.Path.Combine(lsFolder, "page.rtf")
         Dim lsTxt As String = IO.Path.Combine(lsFolder, "page.txt")
-        Answered(SaveAs("Save Print Document", lsRtf), Sub() loWindow.tspSaveButton.PerformClick())
-        Answered(SaveAs("Save Print Document", lsTxt), Sub() loWindow.tspSaveButton.PerformClick())
+        Dim lsShown As String = "", lbLandscape As Boolean
+        Answered(WhenShown(Of Print_Window)(
+            Sub(w)
+                Activate(w)
+                lsShown = w.Text & "|" & w.rtbText.Text
+                AnswerOK("Page Setup", Sub(d) d.Controls.OfType(Of GroupBox).First(Function(g) g.Text = "Orientation").Controls.OfType(Of RadioButton).First(Function(r) r.Text = "L&andscape").Checked = True)
+                w.tspSetupButton.PerformClick()
+                lbLandscape = w.moPrintDocument.DefaultPageSettings.Landscape
+                Answered(SaveAs("Save Print Document", lsRtf), Sub() w.tspSaveButton.PerformClick())
+                Answered(SaveAs("Save Print Document", lsTxt), Sub() w.tspSaveButton.PerformClick())
+                w.tspCloseButton.PerformClick()
+            End Sub), Sub() Main.mnuTools_QuicBoard_View.PerformClick())
+        Assert.Equal("QuicBoard Item 1|first" & vbLf & "second", lsShown.TrimEnd(ControlChars.Lf))
+        Assert.True(lbLandscape)
         Assert.StartsWith("{\rtf", IO.File.ReadAllText(lsRtf))
-        Assert.Equal("first" & vbLf & "second", IO.File.ReadAllText(lsTxt))
+        Assert.Equal("first" & vbLf & "second", IO.File.ReadAllText(lsTxt).TrimEnd(ControlChars.Lf))
+        Assert.False(Main.IsHandleCreated)
     End Sub
 
 End Class

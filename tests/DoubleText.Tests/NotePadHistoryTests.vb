@@ -115,15 +115,16 @@ Public Class NotePadHistoryTests
         Assert.True(loMain.btnOverview.Enabled)
 
         ' The main window would own the window (its handle starts the licence check), so another
-        ' form owns it here. The window fills its text box from the source when first activated.
+        ' form owns it here. The window fills its text box when first activated, which a window
+        ' manager does on showing it; Xvfb has none, so the test does.
         Using loOwner As New Form
             loOwner.Show()
             M_Common.FloatOverview(lsFolder & "\Guide.DbO", loOwner)
             Dim loWindow As Print_Window = Application.OpenForms.OfType(Of Print_Window).Single
             Assert.Same(loOwner, loWindow.Owner)
             Assert.True(loWindow.rtbText.WordWrap)
-            Dim loSource As C_Print_Source = CType(GetType(Print_Window).GetField("moPrintSource", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(loWindow), C_Print_Source)
-            Assert.Equal("Read the guide", loSource.Richtext_Box.Text.Trim)
+            GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loWindow, {EventArgs.Empty})
+            Assert.Equal("Overview|Read the guide", loWindow.Text & "|" & loWindow.rtbText.Text.Trim)
             loWindow.Close()
         End Using
         Assert.False(loMain.IsHandleCreated)
