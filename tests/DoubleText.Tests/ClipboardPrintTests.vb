@@ -309,6 +309,7 @@ Public Class ClipboardPrintTests
         Next
         Assert.NotNull(lsPdf)
         Assert.StartsWith("%PDF", IO.File.ReadAllText(lsPdf))
+        IO.File.Delete(lsPdf)
     End Sub
 
     <Fact>
