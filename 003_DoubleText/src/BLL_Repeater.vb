@@ -29,7 +29,7 @@ Public Class BLL_Repeater
     ''' </summary>
     Private moRequiredResponses As New System.Collections.Hashtable
     ''' <summary>
-    ''' Output buffer, with each line ending in vbCr.
+    ''' Output buffer, with each line ending in vbLf.
     ''' </summary>
     Private moRTB As New RichTextBox
 
@@ -622,7 +622,7 @@ Public Class BLL_Repeater
                                     '17ja20
                                     NextLine = .ModifiedLines(intCtr)
                                     moRTB.AppendText(NextLine)
-                                    moRTB.AppendText(vbCr)
+                                    moRTB.AppendText(vbLf)
                                 Next
                             Else
                                 ' Cancelling appends nothing and ends the run in Repeat.
@@ -668,7 +668,7 @@ Public Class BLL_Repeater
 
                                     moRTB.AppendText(
                                         PreProcessPPCLLine(NextLine))
-                                    moRTB.AppendText(vbCr)
+                                    moRTB.AppendText(vbLf)
                                 Next
 
                             Else                    '  Else of script
@@ -692,8 +692,8 @@ Public Class BLL_Repeater
 
                 End Select
 
-                ' Every output line ends with vbCr.
-                moRTB.AppendText(vbCr)
+                ' Every output line ends with vbLf.
+                moRTB.AppendText(vbLf)
 
             End If                      '  IF NEXTLINE.LENGTH > LINELENGTH
 
@@ -707,7 +707,7 @@ Public Class BLL_Repeater
 
             End Select
 
-            moRTB.AppendText(vbCr)
+            moRTB.AppendText(vbLf)
 
         End If          '  IF MBCHECKLINELENGTH
 

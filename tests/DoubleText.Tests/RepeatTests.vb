@@ -27,10 +27,10 @@ Public Class RepeatTests
     End Sub
 
     ''' <summary>
-    ''' The text with each line end as "|": Mono's RichTextBox gives back the repeater's CR line ends.
+    ''' The text with each line end (CRLF or LF) as "|"; a bare CR stays.
     ''' </summary>
     Private Shared Function Lines(ByVal Text As String) As String
-        Return Text.Replace(vbCrLf, "|").Replace(vbCr, "|").Replace(vbLf, "|")
+        Return Text.Replace(vbCrLf, "|").Replace(vbLf, "|")
     End Function
 
     ''' <summary>
@@ -161,13 +161,13 @@ Public Class RepeatTests
         WhenShown(Of F_Prompt)(
             Sub(f)
                 f.tspLocalListsComboBox.SelectedIndex = 1
-                AnswerFileDialog("Open", lsColours)
+                AnswerFileDialog("Public List", lsColours)
                 WhenShown(Of F_List)(Sub(l)
                                          l.lstList.SelectedIndex = 1
                                          l.tspOKButton.PerformClick()
                                      End Sub)
                 f.tspPublicList_New.PerformClick()
-                AnswerFileDialog("Open", lsTree)
+                AnswerFileDialog("Treelist", lsTree)
                 WhenShown(Of F_TreeList)(Sub(t)
                               Activate(t)
                               With t
@@ -321,7 +321,7 @@ Public Class RepeatTests
                 "00470 C  END", "~@>CE/<@~", "00500 GOTO 00450")
         Answers(Prompt("SF1"))
         Assert.Equal("00100" & vbTab & "C  FAN SF1 START/STOP|00110" & vbTab & "IF(SF1.EQ.ON) THEN GOTO 130|00120" & vbTab & "ON(SF1)|" &
-                     "00130" & vbTab & "C  END|00010" & vbTab & "GOTO 110|", Repeat(lsFolder, "PPCL Fan.DbC"))
+                     "00130" & vbTab & "C  END|00010" & vbTab & "GOTO 110||", Repeat(lsFolder, "PPCL Fan.DbC"))
     End Sub
 
     <Fact>
