@@ -277,7 +277,7 @@ Public Class MainWindowTests
         IO.File.WriteAllText(lsPath, LETTER.Replace("Dear", "~@>RESHST<@~" & vbCrLf & "Dear"))
         Dim loFile As New C_Library_File(lsPath, True, True)
         Assert.True(loFile.ValidFile)
-        Assert.Equal({"Letter.DbC", lsFolder}, {loFile.Filename, loFile.LibraryPath})
+        Assert.Equal({"Letter.DbC", lsFolder.Replace("/", "\")}, {loFile.Filename, loFile.LibraryPath})
         Assert.Equal({"Service letter", "Sign it" & vbCrLf}, {loFile.Title, loFile.Reminder})
         Assert.False(loFile.PPCLFile)
         Assert.True(loFile.ResponseHistory)

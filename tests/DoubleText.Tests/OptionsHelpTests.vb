@@ -108,8 +108,9 @@ Public Class OptionsHelpTests
         Dim liOpen As Integer = -1
         WhenShown(Of F_Options)(
             Sub(f)
+                Dim liBefore As Integer = Application.OpenForms.Count
                 Raise(f, "OnKeyDown", New KeyEventArgs(Keys.F1))
-                liOpen = Application.OpenForms.Count
+                liOpen = Application.OpenForms.Count - liBefore
                 f.Close()
             End Sub)
         Dim loMain As New F_MDIMain
@@ -118,7 +119,7 @@ Public Class OptionsHelpTests
         loAnswer = AnswerMessageBox("OK", loTexts)
         loMain.mnuHelp_UserGuide.PerformClick()
         loAnswer.Stop()
-        Assert.Equal(1, liOpen)
+        Assert.Equal(0, liOpen)
         Assert.Empty(loTexts)
     End Sub
 
