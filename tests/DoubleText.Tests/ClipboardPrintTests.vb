@@ -21,17 +21,6 @@ Public Class ClipboardPrintTests
         Answer.Stop()
     End Sub
 
-    ''' <summary>
-    ''' Answers the Mono save dialog titled Title with the file name Path.
-    ''' </summary>
-    Private Shared Function SaveAs(ByVal Title As String, ByVal Path As String) As Timer
-        Return WhenShown(Function(f) f.Text = Title,
-            Sub(f)
-                f.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "").Text = Path
-                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
-            End Sub)
-    End Function
-
     <Fact>
     Public Sub ClipboardClearFromToolsMenuAsksFirst()
         UseSettings(NewFolder())
@@ -225,14 +214,6 @@ Public Class ClipboardPrintTests
     End Sub
 
     ''' <summary>
-    ''' A window manager activates a window it shows, and the print window fills in its text then;
-    ''' Xvfb has none, so the test does it.
-    ''' </summary>
-    Private Shared Sub Activate(ByVal Window As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
     ''' Answers the visible Mono dialog titled Title: Fill may set it up, then OK is clicked.
     ''' </summary>
     Private Shared Function AnswerOK(ByVal Title As String, Optional ByVal Fill As Action(Of Form) = Nothing) As Timer
@@ -328,8 +309,8 @@ Public Class ClipboardPrintTests
                 AnswerOK("Page Setup", Sub(d) d.Controls.OfType(Of GroupBox).First(Function(g) g.Text = "Orientation").Controls.OfType(Of RadioButton).First(Function(r) r.Text = "L&andscape").Checked = True)
                 w.tspSetupButton.PerformClick()
                 lbLandscape = w.moPrintDocument.DefaultPageSettings.Landscape
-                Answered(SaveAs("Save Print Document", lsRtf), Sub() w.tspSaveButton.PerformClick())
-                Answered(SaveAs("Save Print Document", lsTxt), Sub() w.tspSaveButton.PerformClick())
+                Answered(AnswerFileDialog("Save Print Document", lsRtf), Sub() w.tspSaveButton.PerformClick())
+                Answered(AnswerFileDialog("Save Print Document", lsTxt), Sub() w.tspSaveButton.PerformClick())
                 w.tspCloseButton.PerformClick()
             End Sub), Sub() Main.mnuTools_QuicBoard_View.PerformClick())
         Assert.Equal("QuicBoard Item 1|first" & vbLf & "second", lsShown.TrimEnd(ControlChars.Lf))

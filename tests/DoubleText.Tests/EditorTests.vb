@@ -276,18 +276,7 @@ Public Class EditorTests
         IO.File.WriteAllText(lsFile, "line one" & vbLf & "line two")
         Dim loEdit As F_Edit_LibraryFile = OpenEditor(lsFolder)
         loEdit.rtbText.Text = "old"
-        WhenShown(Function(f) f.Text = "Text File",
-            Sub(f)
-                Dim loAll As New List(Of Control)
-                Dim loQueue As New Queue(Of Control)(f.Controls.Cast(Of Control))
-                While loQueue.Count > 0
-                    Dim loControl As Control = loQueue.Dequeue
-                    loAll.Add(loControl)
-                    For Each loChild As Control In loControl.Controls : loQueue.Enqueue(loChild) : Next
-                End While
-                loAll.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = lsFile
-                loAll.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-            End Sub)
+        AnswerFileDialog("Text File", lsFile)
         loEdit.mnuMarkers_Import_TextFile.PerformClick()
         Assert.StartsWith("line one" & vbLf & "line two", loEdit.rtbText.Text)
 

@@ -74,7 +74,7 @@ Public Class MainWindowTests
         For Each loList As ListView In {loMain.lvwFiles, loMain.lvwText}
             GetType(ListView).GetField("is_selection_available", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(loList, True)
         Next
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loMain, {EventArgs.Empty})
+        Activate(loMain)
         Assert.False(loMain.IsHandleCreated)
         Return loMain
     End Function

@@ -123,7 +123,7 @@ Public Class NotePadHistoryTests
             Dim loWindow As Print_Window = Application.OpenForms.OfType(Of Print_Window).Single
             Assert.Same(loOwner, loWindow.Owner)
             Assert.True(loWindow.rtbText.WordWrap)
-            GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(loWindow, {EventArgs.Empty})
+            Activate(loWindow)
             Assert.Equal("Overview|Read the guide", loWindow.Text & "|" & loWindow.rtbText.Text.Trim)
             loWindow.Close()
         End Using

@@ -34,25 +34,6 @@ Public Class RepeatTests
     End Function
 
     ''' <summary>
-    ''' Answers Mono's open or save dialog of that title with the file Path.
-    ''' </summary>
-    Private Shared Function AnswerFileDialog(ByVal Title As String, ByVal Path As String) As Timer
-        Return WhenShown(Function(f) f.Text = Title,
-            Sub(f)
-                Dim loAll As New List(Of Control)
-                Dim loAdd As Action(Of Control) = Sub(c)
-                                                       loAll.Add(c)
-                                                       For Each loChild As Control In c.Controls
-                                                           loAdd(loChild)
-                                                       Next
-                                                   End Sub
-                loAdd(f)
-                loAll.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path
-                loAll.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
-            End Sub)
-    End Function
-
-    ''' <summary>
     ''' Repeats the library file as the main window does (the path joined with "\") and returns the
     ''' clipboard, which is "unchanged" when the run copies nothing.
     ''' </summary>
@@ -64,14 +45,6 @@ Public Class RepeatTests
         loRepeater.Repeat()
         Return Lines(Clipboard.GetText)
     End Function
-
-    ''' <summary>
-    ''' Xvfb has no window manager to activate a new window, and the tree list fills itself when
-    ''' activated: this raises its Activated event as the window manager would.
-    ''' </summary>
-    Private Shared Sub Activate(ByVal Window As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window, {EventArgs.Empty})
-    End Sub
 
     ''' <summary>
     ''' Answers the modal windows in the order they open, one step each.

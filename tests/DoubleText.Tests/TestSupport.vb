@@ -43,6 +43,33 @@ Friend Module TestSupport
     End Function
 
     ''' <summary>
+    ''' Xvfb has no window manager, so a shown form is never activated: this raises its Activated
+    ''' event as a window manager would (the tree list and print windows fill themselves then).
+    ''' </summary>
+    Friend Sub Activate(ByVal Window As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Window, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Answers Mono's open or save dialog of that title with the file Path.
+    ''' </summary>
+    Friend Function AnswerFileDialog(ByVal Title As String, ByVal Path As String) As Timer
+        Return WhenShown(Function(f) f.Text = Title,
+            Sub(f)
+                Dim loAll As New List(Of Control)
+                Dim loAdd As Action(Of Control) = Sub(c)
+                                                       loAll.Add(c)
+                                                       For Each loChild As Control In c.Controls
+                                                           loAdd(loChild)
+                                                       Next
+                                                   End Sub
+                loAdd(f)
+                loAll.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path
+                loAll.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+            End Sub)
+    End Function
+
+    ''' <summary>
     ''' A new empty folder under the temporary folder.
     ''' </summary>
     Friend Function NewFolder() As String

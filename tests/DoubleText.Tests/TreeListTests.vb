@@ -88,13 +88,6 @@ Public Class TreeListTests
     End Class
 
     ''' <summary>
-    ''' Xvfb has no window manager, so a shown form is never activated: raise what one would.
-    ''' </summary>
-    Private Shared Sub Activated(ByVal Form As Form)
-        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
     ''' Right-clicks report line Index in the filter wizard, which makes it the working line.
     ''' </summary>
     Private Shared Sub RightClickLine(ByVal Wizard As F_Filter_Wizard, ByVal Index As Integer)
@@ -132,7 +125,7 @@ Public Class TreeListTests
         AnswerFileDialogs(lsTree, lsOther)
         Dim loDriver As New Driver(Of F_TreeList)(
             Sub(f)
-                Activated(f)
+                Activate(f)
                 f.tspSearchBox.Text = "102"
                 f.tspGoButton.PerformClick()
                 lcSearched = Node(f.tvwList, "Room 102").BackColor
