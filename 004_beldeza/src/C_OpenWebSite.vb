@@ -11,7 +11,7 @@ Namespace Global.tgs_openwebsite
         ''' here.
         ''' </summary>
         Public Sub New(ByVal URL As String, ByVal Flag1 As Boolean, ByVal Flag2 As Boolean)
-            Process.Start(URL)
+            Call New tgs_launch.C_StartProcess().StartProcess(URL, ProcessWindowStyle.Normal, True)
         End Sub
 
 #End Region

@@ -22,6 +22,8 @@ Namespace Global.tgs_launch
         Public Function StartProcess(ByVal Target As String, ByVal WindowStyle As ProcessWindowStyle, _
                                      ByVal UseShellExecute As Boolean) As Boolean
             Dim loInfo As New ProcessStartInfo(Target)
+            ' Mono hands no URL or mailto: to the desktop itself; xdg-open, the desktop's opener, does.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then loInfo = New ProcessStartInfo("xdg-open", """" & Target & """")
             loInfo.WindowStyle = WindowStyle
             loInfo.UseShellExecute = UseShellExecute
             Try
