@@ -16,24 +16,15 @@ Namespace Global.tgs_arrays
 #Region "Public functions"
 
         Public Sub AddStringToArray(ByRef StringArray() As String, ByVal NewString As String)
-            Dim lnNewIndex As Integer = 0
-            If StringArray IsNot Nothing Then lnNewIndex = StringArray.Length
-            ReDim Preserve StringArray(lnNewIndex)
-            StringArray(lnNewIndex) = NewString
+            Append(StringArray, NewString)
         End Sub
 
         Public Sub AddIntegerToArray(ByRef IntegerArray() As Integer, ByVal NewInteger As Integer)
-            Dim lnNewIndex As Integer = 0
-            If IntegerArray IsNot Nothing Then lnNewIndex = IntegerArray.Length
-            ReDim Preserve IntegerArray(lnNewIndex)
-            IntegerArray(lnNewIndex) = NewInteger
+            Append(IntegerArray, NewInteger)
         End Sub
 
         Public Sub AddBooleanToArray(ByRef BooleanArray() As Boolean, ByVal NewBoolean As Boolean)
-            Dim lnNewIndex As Integer = 0
-            If BooleanArray IsNot Nothing Then lnNewIndex = BooleanArray.Length
-            ReDim Preserve BooleanArray(lnNewIndex)
-            BooleanArray(lnNewIndex) = NewBoolean
+            Append(BooleanArray, NewBoolean)
         End Sub
 
         ''' <summary>
@@ -48,6 +39,17 @@ Namespace Global.tgs_arrays
             Dim ltItem As String = StringArray(Index)
             StringArray(Index) = StringArray(lnNewIndex)
             StringArray(lnNewIndex) = ltItem
+        End Sub
+
+#End Region
+
+#Region "Private functions"
+
+        Private Sub Append(Of T)(ByRef Items() As T, ByVal NewItem As T)
+            Dim lnNewIndex As Integer = 0
+            If Items IsNot Nothing Then lnNewIndex = Items.Length
+            ReDim Preserve Items(lnNewIndex)
+            Items(lnNewIndex) = NewItem
         End Sub
 
 #End Region

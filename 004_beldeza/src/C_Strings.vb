@@ -24,10 +24,7 @@ Namespace Global.tgs_strings
         End Function
 
         Public Sub AddStringToArray(ByRef StringArray() As String, ByVal NewString As String)
-            Dim lnNewIndex As Integer = 0
-            If StringArray IsNot Nothing Then lnNewIndex = StringArray.Length
-            ReDim Preserve StringArray(lnNewIndex)
-            StringArray(lnNewIndex) = NewString
+            Call New tgs_arrays.C_Arrays().AddStringToArray(StringArray, NewString)
         End Sub
 
         ''' <summary>
