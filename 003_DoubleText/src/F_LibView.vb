@@ -245,8 +245,9 @@ Public Class F_LibView
         Dim Counter As Integer
         Dim Item As String
         Item = ""
-        For Counter = 0 To moListboxExtension.BottomIndex
-            Item = moListboxExtension.get_Text(Counter)
+        ' The list box may show titles, so the listed names come from moLibFiles.
+        For Counter = 0 To moLibFiles.Count - 1
+            Item = moLibFiles.FileNameLessExtension(Counter)
             If tht_HashTable.Contains(Item) Then
                 tht_HashTable.Remove(Item)
             End If
@@ -277,17 +278,17 @@ Public Class F_LibView
                 tfa_frmAdd = Nothing
 
                 For Each tde_DictionaryEntry As DictionaryEntry In tht_HashTable
-                    ' The collection gets the name with .DbC put back, while the listbox gets the
-                    ' bare name with the full path as its tag. Hashtable order is unspecified, so
-                    ' newly added files appear in no set order.
+                    ' The collection gets the name with .DbC put back. Hashtable order is
+                    ' unspecified, so newly added files appear in no set order.
                     moLibFiles.Add(tde_DictionaryEntry.Key & ".DbC")
-                    moListboxExtension.Add(tde_DictionaryEntry.Key, tde_DictionaryEntry.Value)
                 Next
 
             End If
 
-            ' Saved even when the dialog is cancelled.
+            ' Saved even when the dialog is cancelled; the list box then shows the saved list,
+            ' with titles or file names.
             moLibFiles.Save()
+            PopulateListbox()
             ResetTopMost()
 
             lstLibraryFiles.Focus()  ' Set focus to the listbox!
@@ -348,13 +349,11 @@ Public Class F_LibView
 
     Private Sub btnSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSort.Click
 
-        ' The listbox and moLibFiles are sorted separately, and later Up, Down and Remove calls
-        ' assume both end up in the same order at every index.
-        moListboxExtension.Sorted = True
-        moListboxExtension.Sorted = False
-
+        ' moLibFiles is sorted by file name and the list box reloaded from it, so later Up, Down
+        ' and Remove calls find the same file at every index in both.
         moLibFiles.Sort()
         moLibFiles.Save()
+        PopulateListbox()
 
     End Sub
 

@@ -231,6 +231,36 @@ Public Class RepeatTests
     End Sub
 
     <Fact>
+    Public Sub LibView_TitleModeAddsOnlyUnlistedFilesAndSortsAsTheDbV()
+        Dim lsFolder As String = NewFolder()
+        Settings(lsFolder, "LibVwSFi=False")
+        Library(lsFolder, "A.DbC", "~~~DOUBLETEXT", "~~~CCTITLE: Zulu report", "a")
+        Library(lsFolder, "C.DbC", "~~~DOUBLETEXT", "~~~CCTITLE: Mike note", "c")
+        Library(lsFolder, "D.DbC", "~~~DOUBLETEXT", "~~~CCTITLE: Echo list", "d")
+        IO.File.WriteAllLines(DbV(lsFolder), {"C.DbC", "A.DbC"})
+        Dim lsOffered As String = ""
+        Using loView As New F_LibView
+            loView.LibraryPath = lsFolder
+            loView.Show()
+            loView.tspArrowButton.PerformClick()
+            WhenShown(Of F_LibView_Add)(Sub(f)
+                                            lsOffered = String.Join(",", f.lstFiles.Items.Cast(Of String))
+                                            f.lstFiles.SetItemChecked(0, True)
+                                            f.tspOKButton.PerformClick()
+                                        End Sub)
+            loView.btnAdd.PerformClick()
+            Assert.Equal("D", lsOffered)
+            Assert.Equal("Mike note,Zulu report,Echo list", Listed(loView))
+            loView.btnSort.PerformClick()
+            Assert.Equal("Zulu report,Mike note,Echo list", Listed(loView))
+            loView.lstLibraryFiles.SelectedIndex = 1
+            loView.btnRemove.PerformClick()
+            Assert.Equal("Zulu report,Echo list", Listed(loView))
+        End Using
+        Assert.Equal({"A.DbC", "D.DbC"}, IO.File.ReadAllLines(DbV(lsFolder)))
+    End Sub
+
+    <Fact>
     Public Sub Repeat_EachMarkerKindGivesItsOutput()
         Dim lsFolder As String = NewFolder()
         Settings(lsFolder)
