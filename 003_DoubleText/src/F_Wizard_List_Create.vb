@@ -135,8 +135,8 @@ Friend Class F_Wizard_List_Create
 
     With itmList
       .Name = txtListName.Text
-      ' Only CR-LF pairs split lines; blank and whitespace-only lines are dropped below.
-      tItems = Split(txtListItems.Text, vbCrLf)
+      ' The text box's own lines; blank and whitespace-only lines are dropped below.
+      tItems = txtListItems.Lines
       txtListItems.Focus()  'Force textbox to set selectionstart properly
       For i = 0 To tItems.GetUpperBound(0)
         ' IndexOf finds the first match, so a repeated item highlights its first copy.

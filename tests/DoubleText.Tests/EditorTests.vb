@@ -209,7 +209,7 @@ Public Class EditorTests
         WhenShown(Of F_Wizard_List_Create)(
             Sub(f)
                 f.txtListName.Text = "techs"
-                f.txtListItems.Text = "Anna" & vbCrLf & vbCrLf & "Bob"
+                f.txtListItems.Text = "Anna" & vbLf & vbLf & "Bob"
                 AnswerMessageBox("OK", loTexts)
                 f.tspOKButton.PerformClick()
                 f.txtListName.Text = "Crew"
