@@ -529,7 +529,7 @@ Public Module M_Common
         Dim mailText As String
         Dim msg As New C_StringBuilder
         With msg
-            ' The result has the form mailto:address?Subject=Title (version); Process.Start hands
+            ' The result has the form mailto:address?Subject=Title (version); StartProcess hands
             ' it to the default mail handler.
             .AppendString(strEMAIL_PREFIX)
             .AppendString(str2GS_Sales)
@@ -541,7 +541,7 @@ Public Module M_Common
             mailText = .FullText
         End With
         msg = Nothing
-        Process.Start(mailText)
+        Call New tgs_launch.C_StartProcess().StartProcess(mailText, ProcessWindowStyle.Normal, True)
     End Sub
     Friend Sub MayNotContainMessage(ByVal ControlName As String)
         ' Keep this list in step with the invalids array in InvalidMarkerCharacter.

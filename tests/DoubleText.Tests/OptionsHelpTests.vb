@@ -134,13 +134,14 @@ Public Class OptionsHelpTests
     End Sub
 
     <Fact>
-    Public Sub WebSiteAndSupportLinksReachTheDesktopOpener()
+    Public Sub WebSiteContactUsAndSupportLinksReachTheDesktopOpener()
         UseSettings(NewFolder())
         Dim lsLog As String = IO.Path.Combine(NewFolder(), "opened.log")
         Environment.SetEnvironmentVariable("XDG_OPEN_LOG", lsLog)
         Dim loMain As New F_MDIMain
         loMain.mnuHelp_DoubleTextOnline.PerformClick()
         loMain.mnuHelp_BuyLicense.PerformClick()
+        loMain.mnuHelp_ContactUs.PerformClick()
         WhenShown(Of F_About)(
             Sub(f)
                 Raise(f.lnkTechSupport, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.lnkTechSupport.Links(0)))
@@ -148,12 +149,14 @@ Public Class OptionsHelpTests
             End Sub)
         loMain.mnuHelp_About.PerformClick()
         Dim ldUntil As Date = Now.AddSeconds(10)
-        While (Not IO.File.Exists(lsLog) OrElse IO.File.ReadAllLines(lsLog).Length < 3) AndAlso Now < ldUntil
+        While (Not IO.File.Exists(lsLog) OrElse IO.File.ReadAllLines(lsLog).Length < 4) AndAlso Now < ldUntil
             Threading.Thread.Sleep(100)
         End While
         Dim lsOpened() As String = IO.File.ReadAllLines(lsLog)
         Assert.Equal({"http://www.vendor.example/doubletext.htm", "http://www.vendor.example/doubletext_buy.htm"}, lsOpened.Where(Function(l) l.StartsWith("http")).OrderBy(Function(l) l))
-        Assert.Matches("^mailto:.+\?Subject=Double Text \(1\.0\.0\.0\)$", lsOpened.Single(Function(l) l.StartsWith("mailto:")))
+        Dim lsMail() As String = lsOpened.Where(Function(l) l.StartsWith("mailto:")).ToArray()
+        Assert.Equal(2, lsMail.Length)
+        Assert.All(lsMail, Sub(l) Assert.Matches("^mailto:.+\?Subject=Double Text \(1\.0\.0\.0\)$", l))
     End Sub
 
     <Fact>
