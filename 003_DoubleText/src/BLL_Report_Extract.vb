@@ -30,10 +30,12 @@ Public Class BLL_Report_Extract
 		'  Create any missing parent nodes
 		'  ===============================
 		s = moFilterFile.RowNodeLevel(FilterRow)
-		' Every empty key from this level up to the root gets a numbered filler key, so a
+		oArrays = New C_Arrays
+		' Every empty key from the root down to this level gets a numbered filler key, so a
 		' child always has a parent key even when the report skipped a level. Each filler uses
-		' up one sequence number. The filler at level s is then replaced below.
-		For i = s To 0 Step -1
+		' up one sequence number, and each one above level s gets a "Filler Node" row, parents first.
+		' The filler at level s is then replaced below.
+		For i = 0 To s
 			If mtNodeKeys(i).Length <= 0 Then
 				miSeq += 1
 				With oSB
@@ -43,6 +45,19 @@ Public Class BLL_Report_Extract
 					.AppendString("Filler Node")
 					mtNodeKeys(i) = .FullText
 				End With
+				If i < s Then
+					oTreelistRecord = New C_TreeList_Record
+					With oTreelistRecord
+						.NodeKey = mtNodeKeys(i)
+						.NodeText = "Filler Node"
+						If i = 0 Then
+							oArrays.AddStringToArray(mtTreeRows, .ParentNode)
+						Else
+							.ParentNodeKey = mtNodeKeys(i - 1)
+							oArrays.AddStringToArray(mtTreeRows, .ChildNode)
+						End If
+					End With
+				End If
 			End If
 		Next
 
@@ -60,7 +75,6 @@ Public Class BLL_Report_Extract
 
 		oSB = Nothing
 
-		oArrays = New C_Arrays
 		oTreelistRecord = New C_TreeList_Record
 
 		Select Case s

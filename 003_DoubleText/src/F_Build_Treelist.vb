@@ -1682,7 +1682,7 @@ Public Class F_Build_Treelist
         ' index 1 keeps the selected node when only its children are removed.
         For liIdx As Integer = ltNodesToRemove.GetUpperBound(0) To lb_Start Step -1
             lo_Node = lo_Tree.FindNodeByTag(tvwTree.Nodes, ltNodesToRemove(liIdx))
-            tvwTree.Nodes.Remove(lo_Node)
+            lo_Node.Remove()
         Next
 
         '----------------------------------------------------------------------------------

@@ -262,6 +262,7 @@ Public Class TreeListTests
                 Pick("Room 102")
                 AnswerMessageBox("OK")
                 f.cmnuTree_Remove_SelectedNode.PerformClick()
+                Assert.Null(Node(f.tvwTree, "Room 102"))
                 Pick("North")
                 f.cmnuTree_Import_Append.PerformClick()
                 f.tspOpen_Filter.PerformClick()
@@ -306,6 +307,31 @@ Public Class TreeListTests
         Assert.Equal("Save as a Public List instead of a Tree List?", lsQuestion.Single)
         Assert.Equal({"~~~DOUBLETEXT", "~~~CCTITLE: Buildings", "~@>LB/Buildings<@~", "~@>LI/North<@~", "~@>LI/South<@~", "~@>LE/<@~"},
                      IO.File.ReadAllLines(lsList))
+    End Sub
+
+    <Fact>
+    Public Sub BuildTreeList_ReportStartingBelowTheTopLevelGetsAFillerParent()
+        Dim lsFolder As String = NewFolder()
+        UseSettings(lsFolder)
+        AnswerFileDialogs(Write(lsFolder, "r.txt", "  Room 001" & vbCrLf & Report), Filter(lsFolder, "OUTLINE", "Building:", "  Room"),
+                          Write(lsFolder, "none.txt", "Nothing here" & vbCrLf))
+        Dim loDriver As New Driver(Of F_Build_Treelist)(
+            Sub(f)
+                f.tspOpen_Report.PerformClick()
+                f.tspOpen_Filter.PerformClick()
+                f.tspExtract_New.PerformClick()
+                Assert.Equal("Filler Node", Node(f.tvwTree, "001").Parent.Text)
+                Assert.Equal({"Filler Node", "North", "South"}, f.tvwTree.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                f.tspOpen_Report.PerformClick()
+                AnswerMessageBox("Yes")
+                f.tspExtract_New.PerformClick()
+                Assert.Equal(3, f.tvwTree.Nodes.Count)
+                AnswerMessageBox("Yes")
+            End Sub)
+        Using loForm As New F_Build_Treelist
+            loForm.ShowDialog()
+        End Using
+        loDriver.Check()
     End Sub
 
 #End Region
