@@ -1079,16 +1079,16 @@ Partial Public Class F_MDIMain
             ByVal e As EventArgs) _
             Handles rdoFilenames.CheckedChanged
 
-        ' During startup, setting the radio buttons must not rename the column or reload the list.
-        If mbLoadingForm Then Return
-
         If rdoFilenames.Checked Then
             ' Column 2 shows either file names or titles. lvwFiles_SizeChanged resizes this same
-            ' column.
-            lvwFiles.Columns(2).Text = "Filename"
+            ' column. It is named here, since the designer checks the button before adding it.
+            chdrFile.Text = "Filename"
         Else
-            lvwFiles.Columns(2).Text = "Title"
+            chdrFile.Text = "Title"
         End If
+
+        ' During startup, setting the radio buttons must not reload the list.
+        If mbLoadingForm Then Return
 
         PopulateListview()
     End Sub

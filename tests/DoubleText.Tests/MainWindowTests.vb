@@ -150,6 +150,17 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub StartWithTitles_NamesTheFileColumnTitle()
+        Dim lsFolder As String = NewFolder()
+        IO.File.WriteAllText(IO.Path.Combine(lsFolder, "dt_ini.txt"), "NvPlFles=False" & vbCrLf)
+        UseSettings(lsFolder)
+        Dim loMain As New F_MDIMain
+        ' What the start does with the setting before the first activation.
+        loMain.rdoTitles.Checked = Not AppINIValues.ShowFilenamesOnNavPanel
+        Assert.Equal("Title", loMain.lvwFiles.Columns(2).Text)
+    End Sub
+
+    <Fact>
     Public Sub DisplayLibraryFile_FillsTheLibraryFileNotePadAndHistoryTabs()
         Dim lsLibrary As String = Nothing
         Dim loMain As F_MDIMain = MainWithSelected("Letter", lsLibrary)
