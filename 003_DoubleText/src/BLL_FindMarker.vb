@@ -39,14 +39,15 @@ Public Class BLL_FindMarker
 #Region "Methods"
 
     ''' <summary>
-    ''' Clears the found flag, the indexes and the trailing text before parsing LibraryFileRow
-    ''' again, so stale results from an earlier row are not reported.
+    ''' Clears the found flag, the indexes, the marker text and the trailing text before parsing
+    ''' LibraryFileRow again, so stale results from an earlier row are not reported.
     ''' </summary>
     Public Sub FindMarker()
         mbMarkerFound = False
         miStartIndex = -1
         miEndIndex = -1
         mtTrailingText = ""
+        mtMarkerText = ""
 
         If Not mtFileRow Is Nothing AndAlso mtFileRow.Length > 0 Then
             mtLeadingText = mtFileRow
@@ -121,7 +122,7 @@ Public Class BLL_FindMarker
                 ltMarkerKey = mtMarkerText.Substring(0, liSepPos + 1)
 
                 ' A key with nothing after the slash gets an empty fields array.
-                If mtMarkerText.EndsWith("/") Then
+                If liSepPos = mtMarkerText.Length - 1 Then
                     Exit Select
                 ElseIf mtMarkerText.Substring(liSepPos + 1) = "^^" Then
                     ReDim atMarkerFields(1)
