@@ -446,6 +446,9 @@ Public Class BLL_Repeater
                                 Exit For
                             End If
                         Next tintResponseCounter
+                        If mbUserCancelled Then
+                            Exit For
+                        End If
 
                     Else
                         ' A row left empty after substitution, such as one holding only F/ or AN/,
@@ -1721,7 +1724,7 @@ Public Class BLL_Repeater
 
     ''' <summary>
     ''' Replaces a PPCL row's library number with the next number in the current sequence. A row
-    ''' passed here must have at least six characters: a five-digit number and one separator.
+    ''' of six characters or fewer yields a numbered line with no text.
     ''' </summary>
     Private Function PreProcessPPCLLine(ByVal NextLine As String) As String
         Dim tintLineNumber As Integer = 10
@@ -1772,7 +1775,9 @@ Public Class BLL_Repeater
 
             .AppendString(vbTab)
             ' The old six-character prefix is dropped and the text follows a tab.
-            .AppendString(objStrings.RemoveTrailingCrLf(NextLine).Substring(6))
+            If objStrings.RemoveTrailingCrLf(NextLine).Length > 6 Then
+                .AppendString(objStrings.RemoveTrailingCrLf(NextLine).Substring(6))
+            End If
 
             tstrNewLine = .FullText
 
