@@ -52,10 +52,12 @@ Public Class C_Filter_File
             tRowData = fsrFilterFile.ReadLine
         Catch ex As Exception
             M_Common.DisplayError(ex.Message, "Error", False)
+            fsrFilterFile.Close()
             Exit Sub
         End Try
-        If tRowData.StartsWith("~~~DOUBLETEXT/FILTER") = False Then
+        If tRowData Is Nothing OrElse tRowData.StartsWith("~~~DOUBLETEXT/FILTER") = False Then
             M_Common.DisplayError("Not a Double Text Filter file", "Error", False)
+            fsrFilterFile.Close()
             Exit Sub
         End If
 
@@ -63,14 +65,16 @@ Public Class C_Filter_File
             tRowData = fsrFilterFile.ReadLine
         Catch ex As Exception
             M_Common.DisplayError(ex.Message, "Error", False)
+            fsrFilterFile.Close()
             Exit Sub
         End Try
-        If tRowData.StartsWith("~~~OUTLINE") Then
+        If tRowData IsNot Nothing AndAlso tRowData.StartsWith("~~~OUTLINE") Then
             'This is the default value - do nothing.
-        ElseIf tRowData.StartsWith("~~~LINEBYLINE") Then
+        ElseIf tRowData IsNot Nothing AndAlso tRowData.StartsWith("~~~LINEBYLINE") Then
             meFilterType = M_Enums.FilterType.LineByLine
         Else
             M_Common.DisplayError("Not a valid Double Text Filter file", "Error", False)
+            fsrFilterFile.Close()
             Exit Sub
         End If
 
@@ -246,7 +250,7 @@ Public Class C_Filter_File
         Next i
 
         ' True when the first row is at the lowest level used in the file.
-        If miRowNodeLevel(0) = 0 Then mbHasAParentNode = True
+        If miRowNodeLevel.Length > 0 AndAlso miRowNodeLevel(0) = 0 Then mbHasAParentNode = True
 
     End Sub
 
@@ -319,7 +323,7 @@ Public Class C_Filter_File
             'Look at the first character of the node level to see if this is a parent node.
             'If it is an integer, this is a normal node at the specified 
             'level. If it is any other characters, then it is a one-time-parent.
-            If IsNumeric(lblLine.NodeLevel.Substring(0, 1)) Then
+            If lblLine.NodeLevel.Length > 0 AndAlso IsNumeric(lblLine.NodeLevel.Substring(0, 1)) Then
                 ' Only the first character is read, so a level field "12" gives level 1, and
                 ' levels run 0 to 9 before normalizing.
                 NodeLevel = CInt(lblLine.NodeLevel.Substring(0, 1))
@@ -604,7 +608,7 @@ Public Class C_Filter_LineByLine_Node
                 ' stored.
                 If fSplit(1).StartsWith("Fm") Then
 
-                    If fSplit(1).Length > 2 Then
+                    If fSplit(1).Length > 2 AndAlso IsNumeric(fSplit(1).Substring(2)) Then
                         meGetFromQualifier = M_Enums.GetQualifier.IncludeFrom
                         miGetFromIncludeFromIndex = CInt(fSplit(1).Substring(2)) - 1
                     Else
@@ -653,7 +657,7 @@ Public Class C_Filter_LineByLine_Node
 
                 If fSplit(1).StartsWith("Fm") Then
 
-                    If fSplit(1).Length > 2 Then
+                    If fSplit(1).Length > 2 AndAlso IsNumeric(fSplit(1).Substring(2)) Then
                         meGetToQualifier = M_Enums.GetQualifier.IncludeFrom
                         miGetToIncludeToIndex = CInt(fSplit(1).Substring(2)) - 1
                     Else
