@@ -18,7 +18,7 @@ Public Class C_History_Timestamp
 
         Dim SB As New C_StringBuilder
         With SB
-            .AppendString(WeekdayName(Weekday(dtRunDate)).PadRight(10, CChar(" ")))
+            .AppendString(WeekdayName(Weekday(dtRunDate, FirstDayOfWeek.Sunday), False, FirstDayOfWeek.Sunday).PadRight(10, CChar(" ")))
             .AppendString(dtRunDate.ToShortDateString.PadLeft(10, CChar(" ")))
             .AppendString(" at ")
             .AppendString(NowTime.Time12Hour)
