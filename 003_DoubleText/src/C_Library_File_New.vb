@@ -61,6 +61,7 @@ Public Class C_Library_File_New
 
         ' The first line is the file signature, and the PPCL variant adds a suffix. The title
         ' line, the optional reminder block and then the body follow in that order.
+        Try
         Select Case mbPPCLFile
             Case False
                 loSWriter.WriteLine("~~~DOUBLETEXT")
@@ -93,13 +94,16 @@ Public Class C_Library_File_New
             loRichTextBox.SelectionLength = 0
             loRichTextBox.SelectedText = ltInsert
             mtRTBText = loRichTextBox.Text
+            loRichTextBox.Dispose()
             loRichTextBox = Nothing
         End If
 
         ' The trailing line break is stripped because WriteLine adds its own line end.
         loSWriter.WriteLine(loStrings.RemoveTrailingCrLf(mtRTBText))
-        loSWriter.Close()
-        loSWriter.Dispose()
+        Finally
+            loSWriter.Close()
+            loSWriter.Dispose()
+        End Try
     End Sub
 
     Public ReadOnly Property AnError() As Boolean
