@@ -58,8 +58,7 @@ Public Class C_Library_Files
     ''' Rescans the folder, which discards any custom order, and overwrites the view file.
     ''' </summary>
     Public Sub Refresh()
-        Me.ReadAllDTFiles()
-        Me.Save()
+        If Me.ReadAllDTFiles() = True Then Me.Save()
     End Sub
 
     Public Sub Remove(ByVal Filename As String)
@@ -81,11 +80,14 @@ Public Class C_Library_Files
     Public Sub Save()
         ' Overwrites the view file with the current order, one filename per line.
         Dim loFile As New System.IO.StreamWriter(mtLibViewPath, False)
-        For i As Integer = 0 To mtLibraryFiles.GetUpperBound(0)
-            loFile.WriteLine(mtLibraryFiles(i))
-        Next
-        loFile.Close()
-        loFile.Dispose()
+        Try
+            For i As Integer = 0 To mtLibraryFiles.GetUpperBound(0)
+                loFile.WriteLine(mtLibraryFiles(i))
+            Next
+        Finally
+            loFile.Close()
+            loFile.Dispose()
+        End Try
     End Sub
 
     Public Sub Sort()
@@ -152,12 +154,15 @@ Public Class C_Library_Files
         Dim loFileStream As New System.IO.StreamReader(mtLibViewPath)
         Dim loArrays As New C_Arrays
         Dim ltText As String
-        Do While loFileStream.Peek <> -1
-            ltText = loFileStream.ReadLine
-            If System.IO.File.Exists(mtLibraryPath & ltText) = True Then loArrays.AddStringToArray(mtLibraryFiles, ltText)
-        Loop
-        loFileStream.Close()
-        loFileStream.Dispose()
+        Try
+            Do While loFileStream.Peek <> -1
+                ltText = loFileStream.ReadLine
+                If System.IO.File.Exists(mtLibraryPath & ltText) = True Then loArrays.AddStringToArray(mtLibraryFiles, ltText)
+            Loop
+        Finally
+            loFileStream.Close()
+            loFileStream.Dispose()
+        End Try
     End Sub
 
     Private Function ReadAllDTFiles() As Boolean
