@@ -139,6 +139,7 @@ Public Class C_Print_Source
             ' on the next call.
             Dim rtbText As New System.Windows.Forms.RichTextBox
             rtbText.Font = _rtb.Font
+            _headerLength = 0
             Select Case _sourceType
                 Case SrcType.None
 
