@@ -36,7 +36,7 @@ Public Class C_Time
         Dim Temp() As String
 
         uTime = Now
-        wTime = uTime.ToString("h:mm tt")
+        wTime = uTime.ToString("h:mm tt", System.Globalization.CultureInfo.InvariantCulture)
         Temp = wTime.Split(CChar(" "))
         HourMin = Temp(0).Split(CChar(":"))
         tHour = CInt(HourMin(0))
@@ -221,9 +221,9 @@ Public Class C_Time
                 Dim HM() As String
                 Dim UmTime() As String
 
-                ' The short time string is split as hour:minute plus AM/PM and converted the same
+                ' The 12-hour time string is split as hour:minute plus AM/PM and converted the same
                 ' way as in the default constructor.
-                wTime = Now.ToShortTimeString()
+                wTime = Now.ToString("h:mm tt", System.Globalization.CultureInfo.InvariantCulture)
 
                 UmTime = wTime.Split(CChar(" "))
                 HM = UmTime(0).Split(CChar(":"))
