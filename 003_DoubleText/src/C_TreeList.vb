@@ -117,6 +117,7 @@ Public Class C_TreeList
         'Load the nodes
         'Suppress drawing the treeview to minimize flicker
         moTreeView.BeginUpdate()
+        Try
         moTreeView.Nodes.Clear()
 
         Dim f As New tgs_folders_and_files.C_FileExists(mtListPath)
@@ -132,7 +133,9 @@ Public Class C_TreeList
             PopulateTreeviewFromFile()
         End If
 
-        moTreeView.EndUpdate()
+        Finally
+            moTreeView.EndUpdate()
+        End Try
 
         ' Selection is by tag, which holds the key read from the file, not the renumbered key.
         tempNode = toTL.FindNodeByTag(moTreeView.Nodes, mtNodeTag)
@@ -294,6 +297,7 @@ Public Class C_TreeList
         tChild = ""
         Dim readLine As String = ""
 
+        Try
         Do While tw.Peek() <> -1
             readLine = tw.ReadLine()
             ' readLine is passed ByRef, so the stored row is the one AddNode rebuilt, still using
@@ -305,8 +309,10 @@ Public Class C_TreeList
 
         Loop
 
-        tw.Close()
-        tw.Dispose()
+        Finally
+            tw.Close()
+            tw.Dispose()
+        End Try
 
         ' This second pass uses moKeyTable to swap file keys for renumbered ones, in both the node
         ' key and the parent key of every stored row.
