@@ -217,6 +217,7 @@ Public Class F_BlocksToInclude
                 ' Groups are looked up by the Name that was set when the group was added.
                 .Group = lvwBlocks.Groups.Item(lsCurrentGROUP)
                 .Tag = lnIndex.ToString
+                .Checked = moLibraryFile.BlockIncluded(lnIndex)
             End With
 
             lvwBlocks.Items.Add(loListItemString)
