@@ -1780,12 +1780,15 @@ Public Class F_Build_Treelist
 
             ' Writes one record per line in array order, so the file keeps parents before their
             ' children.
-            For liNode As Integer = 0 To mtTreeNodes.GetUpperBound(0)
-                lo_Text.WriteLine(mtTreeNodes(liNode))
-            Next
+            Try
+                For liNode As Integer = 0 To mtTreeNodes.GetUpperBound(0)
+                    lo_Text.WriteLine(mtTreeNodes(liNode))
+                Next
 
-            lo_Text.Close()
-            lo_Text.Dispose()
+            Finally
+                lo_Text.Close()
+                lo_Text.Dispose()
+            End Try
 
         ElseIf SavingList Then
             Dim lo_PublicList As New C_Library_File_New
@@ -1817,6 +1820,7 @@ Public Class F_Build_Treelist
             lo_PublicList.Save(lo_Folder.FolderFromPath(lt_NewFile, "\"))
             If lo_PublicList.AnError Then
                 DisplayError(lo_PublicList.ErrorMsg, "Error", False)
+                Exit Sub
             End If
 
         End If
