@@ -195,7 +195,9 @@ Public Class F_Clipboard
 
         ' Clear first, so no other format from an earlier copy stays beside the new text.
         Clipboard.Clear()
-        Clipboard.SetText(rtbClipboard.Text)
+        If rtbClipboard.Text.Length > 0 Then
+            Clipboard.SetText(rtbClipboard.Text)
+        End If
         tspUpdateClipboardButton.Enabled = False
 
     End Sub
@@ -225,12 +227,15 @@ Public Class F_Clipboard
                         intIndex = .SelectedIndex
 
                     End If
+                    .Dispose()
 
                 End With
 
                 ' The index stays -1 unless the user confirms the dialog with OK.
                 If intIndex > -1 Then
                     CopyToClipboard(quicBoard(intIndex))
+                Else
+                    Exit Sub
                 End If
 
         End Select
