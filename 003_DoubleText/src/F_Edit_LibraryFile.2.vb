@@ -770,11 +770,13 @@ Get_Library_File:
          PM = BLLFM.Marker
          If Not PM.MarkerValid Then
             Me.RTB_ResetCurrentCursor(rtbText)
+            Me.RichtextboxEndUpdate()
             DisplayError("Marker invalid", "Error", False)
             Exit Sub
          End If
       Else
          Me.RTB_ResetCurrentCursor(rtbText)
+         Me.RichtextboxEndUpdate()
          DisplayError("Marker not found", "Error", False)
          Exit Sub
       End If
