@@ -103,6 +103,7 @@ Partial Public Class F_Edit_LibraryFile
     If tblnOK Then
       txtLibrary.Text = ttNewLibrary
     End If
+    Call TurnOnArrow()
   End Sub
 
   '''<summary>Check that all the data is present and in the correct format</summary>
@@ -189,11 +190,12 @@ Partial Public Class F_Edit_LibraryFile
     Dim tlngEndLine As Long
     Dim tclsMarker As New C_Marker
     Dim ttRTBText As New RichTextBox
+    Dim tFont As New Font("Courier New", 8.25)
 
     ' Colouring is done in a hidden RichTextBox and copied back in one step, so the visible box is
     ' rewritten only once.
     With ttRTBText
-      .Font = New Font("Courier New", 8.25)
+      .Font = tFont
       .WordWrap = False
       .Text = rtbText.Text
       .Select(0, .TextLength)
@@ -266,6 +268,8 @@ Partial Public Class F_Edit_LibraryFile
     End If
 
     rtbText.Rtf = ttRTBText.Rtf
+    ttRTBText.Dispose()
+    tFont.Dispose()
     ttRTBText = Nothing
 
     ' The first-line jump has to run before the cursor reset. Selecting the first visible line
