@@ -58,7 +58,14 @@ Public Class F_Edit_RTB
             ' tbExitNow is always True, so this is the True case: an OK close saves before
             ' returning OK.
             Case tbExitNow
+                ' Save clears this flag only when the write succeeds; on failure the form stays open.
+                mbDataChanged = True
                 Save()
+                If mbDataChanged Then
+                    mbOKClicked = False
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 Me.DialogResult = DialogResult.OK
         End Select
     End Sub
@@ -74,10 +81,12 @@ Public Class F_Edit_RTB
                 Case Keys.H
                     'Find and Replace...
                     FindReplace(FindReplaceMode.Replace)
+                    e.SuppressKeyPress = True
                 Case Keys.S
                     Save()
                 Case Keys.Y
                     TextRedo()
+                    e.SuppressKeyPress = True
             End Select
         Else
             Select Case e.KeyCode
