@@ -130,12 +130,12 @@ Public Class F_Filter_Wizard
 
                     Case Keys.Right
 
-                        MoveRight()
+                        If tabFilters.SelectedIndex = 0 Then MoveRight()
                         e.Handled = True
 
                     Case Keys.Left
 
-                        MoveLeft()
+                        If tabFilters.SelectedIndex = 0 Then MoveLeft()
                         e.Handled = True
 
                 End Select
@@ -580,7 +580,9 @@ Public Class F_Filter_Wizard
                 ' The right-clicked line of the report becomes the working line. WordWrap is off
                 ' in rtbText, so the display line index from GetLineFromCharIndex matches the
                 ' index into Lines.
-                rtbLine.Text = .Lines(.GetLineFromCharIndex(.SelectionStart))
+                If .GetLineFromCharIndex(.SelectionStart) < .Lines.Length Then
+                    rtbLine.Text = .Lines(.GetLineFromCharIndex(.SelectionStart))
+                End If
 
             End With
 
@@ -1535,6 +1537,7 @@ Public Class F_Filter_Wizard
         Catch ex As Exception
 
             DisplayError(ex.Message, "Error", False)
+            Writer.Close()
             Exit Sub
 
         End Try
@@ -1562,6 +1565,7 @@ Public Class F_Filter_Wizard
             Catch ex As Exception
 
                 DisplayError(ex.Message, "Error", False)
+                Writer.Close()
                 Exit Sub
 
             End Try
@@ -1632,6 +1636,7 @@ Public Class F_Filter_Wizard
         Catch ex As Exception
 
             DisplayError(ex.Message, "Error", False)
+            Writer.Close()
             Exit Sub
 
         End Try
@@ -1649,6 +1654,7 @@ Public Class F_Filter_Wizard
                 Catch ex As Exception
 
                     DisplayError(ex.Message, "Error", False)
+                    Writer.Close()
                     Exit Sub
 
                 End Try
