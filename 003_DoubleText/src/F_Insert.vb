@@ -472,7 +472,7 @@ Public Class F_Insert
 			lo_List = lo_PublicList.LocalList(0)
 
 			If Not (lo_List Is Nothing) Then
-				Dim lo_F_List As New F_List
+				Using lo_F_List As New F_List
 				With lo_F_List
 					.LastResponseText = NodeText
 					.TypeOfList = ListType.PublicList
@@ -492,6 +492,7 @@ Public Class F_Insert
 				Else
 					Return False
 				End If
+				End Using
 			Else
 				lbInvalidList = True
 			End If
@@ -584,7 +585,7 @@ Public Class F_Insert
 
 	Private Function TreeListSelectionOK(ByRef ListPath As String, _
 	 Optional ByRef NodeText As String = "") As Boolean
-		Dim lo_F_Treelist As New F_TreeList
+		Using lo_F_Treelist As New F_TreeList
 		lo_F_Treelist.TreelistPath = ListPath
 		lo_F_Treelist.PromptName = Me.lblPromptName.Text
 		lo_F_Treelist.DisableAgainButton()
@@ -602,6 +603,7 @@ Public Class F_Insert
 		Else
 			Return False
 		End If
+		End Using
 	End Function 'TreeListSelectionOK
 
 	''' <summary>
