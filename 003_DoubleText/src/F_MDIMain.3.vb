@@ -194,6 +194,7 @@ Partial Public Class F_MDIMain
 		' Browse for the copy path.
 		oFile = New C_Folders_And_Files
 		If Not oFile.BrowseForFolder("", "Copy Destination", strDestination, True, False) Then
+			M_Common.TurnOnArrow()
 			Exit Sub
 		End If
 		
@@ -211,6 +212,7 @@ Partial Public Class F_MDIMain
 				Case FileCopyOrMove.Move
 					DisplayOops("File may not be moved to the same folder", True, Nothing)
 			End Select
+			M_Common.TurnOnArrow()
 			Exit Sub
 		End If
 		
@@ -224,7 +226,7 @@ Partial Public Class F_MDIMain
 		If File.Exists(strDestination) Then
 			' File.Copy without an overwrite flag fails when the target exists, so the old file is
 			' deleted first once the user confirms.
-			If MessageBox.Show("The file already exists in the new folder. Ok to overwrite?", "File Exists", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then Exit Sub
+			If MessageBox.Show("The file already exists in the new folder. Ok to overwrite?", "File Exists", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Cancel Then M_Common.TurnOnArrow() : Exit Sub
 			Try
 				File.Delete(strDestination)
 			Catch ex As Exception
