@@ -75,7 +75,9 @@ Partial Public Class F_MDIMain
                 ' Puts back the clipboard text captured at the start, in place of the repeated
                 ' result just saved.
                 Clipboard.Clear()
-                Clipboard.SetText(rtbTempClipboard.Text)
+                If rtbTempClipboard.Text.Length > 0 Then
+                    Clipboard.SetText(rtbTempClipboard.Text)
+                End If
             End If
         End If
 
@@ -151,7 +153,7 @@ Partial Public Class F_MDIMain
             If .ShowDialog() = DialogResult.OK Then
                 ' Saved as plain text, so no RTF markup goes into the file.
                 rtbTempClipboard.SaveFile(.FileName, RichTextBoxStreamType.PlainText)
-                mtLastSavePath = .FileName
+                mtLastSavePath = Path.GetDirectoryName(.FileName)
             End If
 
 
