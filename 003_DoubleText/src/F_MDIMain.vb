@@ -37,14 +37,14 @@ Partial Public Class F_MDIMain
    ''' counterpart of minimizing to the system tray.
    ''' </summary>
    Public Declare Function OpenIcon Lib "user32" ( _
-         ByVal hwnd As Long) As Long
+         ByVal hwnd As IntPtr) As Integer
 
    ''' <summary>
    ''' SetForegroundWindow is the Win32 call that brings a window to the front. Restoring a window
    ''' alone may leave it behind other windows.
    ''' </summary>
    Public Declare Function SetForegroundWindow Lib "user32" ( _
-         ByVal hwnd As Long) As Long
+         ByVal hwnd As IntPtr) As Integer
 
    Private mbIgnoreClick As Boolean = False
    Private mbNoIndent As Boolean = False
