@@ -158,7 +158,8 @@ Public Class F_Prompt
             Dim olist As New C_List
             olist = codb.LocalList(0)
             If Not olist Is Nothing Then
-                With New F_List
+                Using oListForm As New F_List
+                With oListForm
                     .LastResponseText = NodeText
                     .TypeOfList = M_Enums.ListType.PublicList
                     .List = olist
@@ -173,6 +174,7 @@ Public Class F_Prompt
                         Return False
                     End If
                 End With
+                End Using
             Else
                 ' bOK marks a file that is not valid or has no first list. It triggers the error
                 ' message and a False result.
@@ -265,7 +267,8 @@ Public Class F_Prompt
     ''' </summary>
     Private Function TreeListSelectionOK(ByRef ListPath As String, Optional ByRef NodeText As String = "") As Boolean
 
-        With New F_TreeList
+        Using oTreeForm As New F_TreeList
+        With oTreeForm
             .TreelistPath = ListPath
             .PromptName = lblPromptName.Text
             .DisableAgainButton()
@@ -281,6 +284,7 @@ Public Class F_Prompt
                 Return False
             End If
         End With
+        End Using
     End Function
     ''' <summary>
     ''' Puts NewPath first, then the earlier paths without it, keeping at most 10. For example, [A,
