@@ -126,6 +126,7 @@ Public Class F_QuicBoard
 #Region "Private methods"
 
   Private Sub DeleteItem()
+    If quicBoard.Count <= 0 Then Exit Sub
     ' The default is No, so pressing Enter in the prompt keeps the item.
     If MessageBox.Show("Delete the displayed item from the QuicBoard?",
                        "QuicBoard",
