@@ -61,7 +61,9 @@ Public Class F_Wizard_Block
         'The current screen location is saved to the _INI as the "last location for use/reuse of this form. 
         'Note save Normal state details only. Minimize/maximize not saved
         '_INI values are not written until Close().
-        M_Common.AppINIValues.BlockWizardState = Me.WindowState
+        If Me.WindowState <> FormWindowState.Minimized Then
+            M_Common.AppINIValues.BlockWizardState = Me.WindowState
+        End If
         ' Only Normal bounds are stored, so a minimized or maximized window never overwrites the
         ' restore size and position.
         If Me.WindowState = FormWindowState.Normal Then
@@ -301,6 +303,7 @@ Public Class F_Wizard_Block
         If Not rdoAllLibraryFiles.Checked Then
             ' BeginUpdate must be paired with EndUpdate before leaving, or the list stays frozen.
             Me.lvwExistingMarkers.EndUpdate()
+            M_Common.TurnOnArrow()
             Exit Sub
         End If
         loLibraryFiles = New C_Library_Files(Me.mtLibraryFolder, False)
