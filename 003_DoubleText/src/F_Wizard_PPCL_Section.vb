@@ -203,6 +203,10 @@ Public Class F_Wizard_PPCL_Section
                 M_Common.DisplayError("The Specific Value is not numeric", "Error", False)
                 txtSpecificValue.Focus()
                 Return bSuccessful
+            ElseIf Not FitsInteger(txtSpecificValue.Text) Then
+                M_Common.DisplayError("The Specific Value is out of range", "Error", False)
+                txtSpecificValue.Focus()
+                Return bSuccessful
             End If
         End If
 
@@ -215,6 +219,15 @@ Public Class F_Wizard_PPCL_Section
 
         Return True
 
+    End Function
+
+    Private Function FitsInteger(ByVal sValue As String) As Boolean
+        Try
+            Dim iTemp As Integer = CInt(sValue)
+            Return True
+        Catch ex As OverflowException
+            Return False
+        End Try
     End Function
 
     Private Sub OKButton()
