@@ -248,6 +248,7 @@ Public Module M_Common
                 If frmQB.ShowDialog = DialogResult.OK Then
                     indexOfItemToCopy = frmQB.SelectedIndex
                 End If
+                frmQB.Dispose()
                 frmQB = Nothing
                 ' -1 means the picker was cancelled; any other value is used as an index into
                 ' quicBoard as returned by F_QuicBoard.
@@ -259,6 +260,7 @@ Public Module M_Common
     Friend Sub DisplayClipboard()
         Dim frmClip As New F_Clipboard
         frmClip.ShowDialog()
+        frmClip.Dispose()
     End Sub
     Public Sub DisplayError(ByVal ErrMsg As String, _
                             Optional ByVal ErrTitle As String = "Error", _
@@ -314,6 +316,7 @@ Public Module M_Common
                 If frmQB.ShowDialog = DialogResult.OK Then
                     indexOfItemToDisplay = frmQB.SelectedIndex
                 End If
+                frmQB.Dispose()
                 frmQB = Nothing
                 If indexOfItemToDisplay > -1 Then
                     DisplayQuicBoardItem(indexOfItemToDisplay)
