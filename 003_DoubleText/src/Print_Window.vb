@@ -122,7 +122,7 @@ Partial Public Class Print_Window
 
     End Sub
     ''' <summary>
-    ''' The document name is applied to the print document only in this handler.
+    ''' The document name is applied to the print document in this handler and in the print handler.
     ''' </summary>
     Private Sub tspPreviewButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspPreviewButton.Click
 
@@ -139,6 +139,8 @@ Partial Public Class Print_Window
     End Sub
     Private Sub tspPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tspPrint.Click
 
+        ' apply document name
+        moPrintDocument.DocumentName = mtDocumentName
         ' display print dialog - if ok then create a new printjob
         If moPrintDialog.ShowDialog = DialogResult.OK Then moPrintDocument.Print()
 
@@ -177,7 +179,7 @@ Partial Public Class Print_Window
                 End If
 
                 ' record last save path
-                mtLastSavePath = .FileName
+                mtLastSavePath = System.IO.Path.GetDirectoryName(.FileName)
             End If
 
         End With
@@ -639,10 +641,10 @@ Partial Public Class Print_Window
         With moPrintSetupDialog.Document.DefaultPageSettings
 
             ' set up page setup defaults
-            .Margins.Top = miMarginTop
+            .Margins.Top = Math.Max(0, miMarginTop)
             .Margins.Left = miMarginLeft
             .Margins.Right = miMarginRight
-            .Margins.Bottom = miMarginBottom
+            .Margins.Bottom = Math.Max(0, miMarginBottom)
             .Landscape = mbLandscape
 
         End With
@@ -660,6 +662,7 @@ Partial Public Class Print_Window
             .AllowPrintToFile = mbAllowPrintToFile
             .AllowSelection = mbAllowSelection
             .AllowSomePages = mbAllowSomePages
+            .UseEXDialog = True
             .ShowHelp = mbShowHelp
             .ShowNetwork = mbShowNetwork
             .Document = moPrintDocument
