@@ -593,6 +593,7 @@ Public Structure S_App_INI
 
         Dim SR As System.IO.StreamReader
         SR = System.IO.File.OpenText(gtApp_INI_Path)
+        Try
         Dim myIniParts() As String = New String() {}
         ' Peek returns -1 only at the end of the stream, so an empty file leaves every default in
         ' place.
@@ -606,8 +607,10 @@ Public Structure S_App_INI
             ' while each list line adds an entry.
             If myIniParts.GetUpperBound(0) = 1 Then InterpretItem(myIniParts)
         Loop
+        Finally
         SR.Close()
         SR.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Sets variable based on the string from the INI file
