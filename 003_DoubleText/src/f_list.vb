@@ -169,7 +169,7 @@ Public Class F_List
                                   ByVal e As System.EventArgs) Handles tspOKButton.Click
 
         ' Set response text
-        mtResponseText = Me.lstList.SelectedItems(0).ToString
+        If Me.lstList.SelectedItems.Count > 0 Then mtResponseText = Me.lstList.SelectedItems(0).ToString
 
         ' OK button has been clicked
         mbClickedOK = True
