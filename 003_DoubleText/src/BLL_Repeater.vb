@@ -1324,6 +1324,7 @@ Public Class BLL_Repeater
                                 blnValidResponse = False
 
                         End Select
+                        fList.Dispose()
 
                     Else
                         ' A missing local list ends the run.
@@ -1425,6 +1426,7 @@ Public Class BLL_Repeater
                                         blnValidResponse = false
 
                                 End Select
+                                fList.Dispose()
 
                             Else
                                 blnListNotFound = true
@@ -1510,6 +1512,7 @@ Public Class BLL_Repeater
                             blnValidResponse = false
 
                         End If
+                        fTreeList.Dispose()
                     End If
 
                 ' Invariant formats give the same output whatever the PC's culture. For 25 May

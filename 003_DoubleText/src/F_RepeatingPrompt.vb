@@ -427,7 +427,7 @@ Public Class F_RepeatingPrompt
             oPublicList = oPublicFile.LocalList(0)
 
             If (oPublicList IsNot Nothing) Then
-                Dim oForm As New F_List
+                Using oForm As New F_List
 
                 With oForm
                     .LastResponseText = NodeText
@@ -448,6 +448,7 @@ Public Class F_RepeatingPrompt
                 Else
                     Return False
                 End If
+                End Using
             Else
                 lbError = True
             End If
@@ -545,7 +546,7 @@ Public Class F_RepeatingPrompt
     ''' and receives that node's text.
     ''' </summary>
     Private Function TreeListSelectionOK(ByRef ListPath As String, Optional ByRef NodeText As String = "") As Boolean
-        Dim oForm As New F_TreeList
+        Using oForm As New F_TreeList
 
         With oForm
             .TreelistPath = ListPath
@@ -566,6 +567,7 @@ Public Class F_RepeatingPrompt
                 Return True
             End If
         End If
+        End Using
 
         Return False
     End Function
