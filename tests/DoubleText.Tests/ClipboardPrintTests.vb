@@ -42,7 +42,7 @@ Public Class ClipboardPrintTests
         quicBoard.Add("from quicboard")
         Clipboard.SetText("alpha")
         Dim lsShown As String = "", lbSaveAtStart As Boolean = True, lsCopied As String = "", lsSaved As String = ""
-        Dim lsAfterClear As String = "x"
+        Dim lsAfterClear As String = "x", lbSavedEmpty As Boolean = False
         Answered(WhenShown(Of F_Clipboard)(
             Sub(f)
                 lsShown = f.rtbClipboard.Text
@@ -56,6 +56,11 @@ Public Class ClipboardPrintTests
                 AnswerMessageBox("Yes")
                 f.tspClearButton.PerformClick()
                 lsAfterClear = Clipboard.GetText() & "|" & f.rtbClipboard.Text
+                ' Saving a text that was all deleted leaves the clipboard empty.
+                f.rtbClipboard.Text = "x"
+                f.rtbClipboard.Text = ""
+                f.tspUpdateClipboardButton.PerformClick()
+                lbSavedEmpty = Not f.tspUpdateClipboardButton.Enabled AndAlso Clipboard.GetText() = ""
                 f.tspCloseButton.PerformClick()
             End Sub), Sub() Main.mnuTools_Clipboard_View.PerformClick())
         Assert.Equal("alpha", lsShown)
@@ -65,6 +70,7 @@ Public Class ClipboardPrintTests
         Assert.Equal(2, quicBoard.Count)
         Assert.Equal("from quicboard, edited", quicBoard(1))
         Assert.Equal("|", lsAfterClear)
+        Assert.True(lbSavedEmpty)
         Assert.Contains("ClpBdTop=", IO.File.ReadAllText(IO.Path.Combine(lsFolder, "dt_ini.txt")))
     End Sub
 

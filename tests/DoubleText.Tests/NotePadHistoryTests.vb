@@ -101,6 +101,24 @@ Public Class NotePadHistoryTests
         Assert.Equal("Call Ann back", loMain.rtbNotePad.Text.Trim)
         Assert.Equal("Y", loMain.lvwFiles.Items(0).SubItems(4).Text)
         Assert.False(loMain.IsHandleCreated)
+
+        ' A save that fails (the path is now a folder) shows the error and keeps the editor open.
+        Dim lsNotePad As String = IO.Path.Combine(lsFolder, "Letter.DbN")
+        Using loEditor As New F_Edit_RTB
+            loEditor.LoadTheFile(lsNotePad)
+            loEditor.Show()
+            IO.File.Delete(lsNotePad)
+            IO.Directory.CreateDirectory(lsNotePad)
+            Dim loTexts As New List(Of String)
+            AnswerMessageBox("OK", loTexts)
+            loEditor.tspOKButton.PerformClick()
+            Assert.Single(loTexts)
+            Assert.True(loEditor.Visible)
+            IO.Directory.Delete(lsNotePad)
+            loEditor.tspOKButton.PerformClick()
+            Assert.False(loEditor.Visible)
+            Assert.True(IO.File.Exists(lsNotePad))
+        End Using
     End Sub
 
     <Fact>

@@ -47,9 +47,9 @@ Public Class RepeatTests
     End Function
 
     ''' <summary>
-    ''' Answers the modal windows in the order they open, one step each.
+    ''' Answers the modal windows in the order they open, one step each; its timer is returned.
     ''' </summary>
-    Private Shared Sub Answers(ParamArray Steps() As Action(Of Form))
+    Private Shared Function Answers(ParamArray Steps() As Action(Of Form)) As Timer
         Dim loDone As New List(Of Form)
         Dim liNext As Integer = 0
         Dim loTimer As New Timer With {.Interval = 50}
@@ -63,7 +63,8 @@ Public Class RepeatTests
                 Steps(liNext - 1)(loForm)
             End Sub
         loTimer.Start()
-    End Sub
+        Return loTimer
+    End Function
 
     Private Shared Function Prompt(ByVal Text As String) As Action(Of Form)
         Return Sub(f)
@@ -110,18 +111,21 @@ Public Class RepeatTests
         Dim lsFolder As String = NewFolder()
         Settings(lsFolder)
         Library(lsFolder, "Note.DbC", "~~~DOUBLETEXT", "Note for ~@>PO/Name<@~", "End")
-        Clipboard.SetText("before")
         Dim loMain As New F_MDIMain
         loMain.txtLocalPath.Text = lsFolder
         SelectFile(loMain, 0)
-        WhenShown(Of F_Prompt)(Sub(f)
-                                   f.txtResponse.Text = "Bob"
-                                   f.tspOKButton.PerformClick()
-                                   AnswerFileDialog("Repeat To File", IO.Path.Combine(lsFolder, "out.txt"))
-                               End Sub)
-        loMain.mnuFile_RepeatToFile.PerformClick()
-        Assert.Equal("Note for Bob|End|", Lines(IO.File.ReadAllText(IO.Path.Combine(lsFolder, "out.txt"))))
-        Assert.Equal("before", Clipboard.GetText)
+        ' A clipboard that held no text is left empty.
+        For Each lsBefore As String In {"before", ""}
+            If lsBefore.Length > 0 Then Clipboard.SetText(lsBefore) Else Clipboard.Clear()
+            WhenShown(Of F_Prompt)(Sub(f)
+                                       f.txtResponse.Text = "Bob"
+                                       f.tspOKButton.PerformClick()
+                                       AnswerFileDialog("Repeat To File", IO.Path.Combine(lsFolder, "out" & lsBefore & ".txt"))
+                                   End Sub)
+            loMain.mnuFile_RepeatToFile.PerformClick()
+            Assert.Equal("Note for Bob|End|", Lines(IO.File.ReadAllText(IO.Path.Combine(lsFolder, "out" & lsBefore & ".txt"))))
+            Assert.Equal(lsBefore, Clipboard.GetText)
+        Next
     End Sub
 
     <Fact>
@@ -321,10 +325,10 @@ Public Class RepeatTests
         Settings(lsFolder)
         Library(lsFolder, "PPCL Fan.DbC", "~~~DOUBLETEXT/PPCL", "~~~CCTITLE: Fan control", "~@>CB/001000010Fan section<@~",
                 "00010 C  FAN ~@>P/Fan^^SF1<@~ START/STOP", "00450 IF(~@>P/Fan<@~.EQ.ON) THEN GOTO 00470", "00460 ON(~@>P/Fan<@~)",
-                "00470 C  END", "~@>CE/<@~", "00500 GOTO 00450")
+                "00470 C  END", "~@>P/Fan<@~", "~@>CE/<@~", "00500 GOTO 00450")
         Answers(Prompt("SF1"))
         Assert.Equal("00100" & vbTab & "C  FAN SF1 START/STOP|00110" & vbTab & "IF(SF1.EQ.ON) THEN GOTO 130|00120" & vbTab & "ON(SF1)|" &
-                     "00130" & vbTab & "C  END|00010" & vbTab & "GOTO 110||", Repeat(lsFolder, "PPCL Fan.DbC"))
+                     "00130" & vbTab & "C  END|00140" & vbTab & "|00010" & vbTab & "GOTO 110||", Repeat(lsFolder, "PPCL Fan.DbC"))
     End Sub
 
     <Fact>
@@ -349,6 +353,22 @@ Public Class RepeatTests
         Assert.Equal("unchanged", Repeat(lsFolder, "Ask.DbC"))
         Answers(Prompt("Ann"), Sub(f) CType(f, F_MaxLineLength).tspCancelButton.PerformClick())
         Assert.Equal("unchanged", Repeat(lsFolder, "Ask.DbC"))
+        ' Cancelling the dialog for an insert's line ends the run: the prompt after it is not asked.
+        Library(lsFolder, "Insert.DbC", "~~~DOUBLETEXT", "~@>G/005<@~", "~@>I/Note<@~", "~@>P/After<@~")
+        Dim loAsked As New List(Of String)
+        Dim loTimer As Timer = Answers(Sub(f)
+                                           CType(f, F_Insert).txtResponse.Text = "too long"
+                                           CType(f, F_Insert).tspOKButton.PerformClick()
+                                       End Sub,
+                                       Sub(f) CType(f, F_MaxLineLength).tspCancelButton.PerformClick(),
+                                       Sub(f)
+                                           loAsked.Add(f.Text)
+                                           CType(f, F_Prompt).tspCancelButton.PerformClick()
+                                       End Sub)
+        Dim lsCopied As String = Repeat(lsFolder, "Insert.DbC")
+        loTimer.Stop()
+        Assert.Equal("unchanged", lsCopied)
+        Assert.Empty(loAsked)
     End Sub
 
 End Class

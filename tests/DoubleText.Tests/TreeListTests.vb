@@ -389,8 +389,15 @@ Public Class TreeListTests
         Assert.Null(Extract(Report, Filter(lsFolder, "LINEBYLINE", "1%^&Building:%^&11%^&EOL%^&Parent", "3%^&Room%^&3%^&1st")))
         AnswerMessageBox("OK", loTexts)
         Assert.Null(Extract(Report, Filter(lsFolder, "OUTLINE", "  Room", "Building:")))
+        ' An empty file, and a line-by-line filter whose first record is not valid.
+        AnswerMessageBox("OK", loTexts)
+        Assert.False(New C_Filter_File(Write(lsFolder, "z.DbF", "")).ValidFilter)
+        AnswerMessageBox("OK", loTexts)
+        AnswerMessageBox("OK", loTexts)
+        Assert.Null(Extract(Report, Filter(lsFolder, "LINEBYLINE", "3%^&Room%^&3%^&1st")))
         Assert.Equal({"Not a Double Text Filter file", "Not a valid Double Text Filter file", "Filter record not valid", "Filter error",
-                      "The report extract filter does not include at least one parent node"}, loTexts)
+                      "The report extract filter does not include at least one parent node", "Not a Double Text Filter file",
+                      "Filter record not valid", "Filter error"}, loTexts)
     End Sub
 
     <Fact>
