@@ -2,7 +2,7 @@ Imports Xunit
 Imports Double_Text
 
 ''' <summary>
-''' Jobs 30 to 33: clearing and viewing the clipboard, the QuicBoard, and the print window's text,
+''' Clearing and viewing the clipboard, the QuicBoard, and the print window's text,
 ''' paging and saving. The main window is the default instance and never gets a handle.
 ''' </summary>
 Public Class ClipboardPrintTests

@@ -2,7 +2,7 @@ Imports Xunit
 Imports Double_Text
 
 ''' <summary>
-''' Jobs 20-24: the note pad (.DbN), the overview (.DbO) and the response history (.DbHi, legacy
+''' The note pad (.DbN), the overview (.DbO) and the response history (.DbHi, legacy
 ''' .DbH), on hand-made library folders, and BLL_History's rules.
 ''' </summary>
 Public Class NotePadHistoryTests
@@ -42,7 +42,7 @@ Public Class NotePadHistoryTests
     End Function
 
     ''' <summary>
-    ''' The main window on Folder with Letter.DbC displayed (J4), its handle never created. Mono's
+    ''' The main window on Folder with Letter.DbC displayed, its handle never created. Mono's
     ''' ListView keeps no selection until its handle exists, so the flag that a handle sets is
     ''' set here, as the user's click would find it.
     ''' </summary>
@@ -67,10 +67,10 @@ Public Class NotePadHistoryTests
                                  End Sub)
     End Sub
 
-#Region "J20-J22 note pad and overview"
+#Region "Note pad and overview"
 
     <Fact>
-    Public Sub J20_EditNotePadWritesRtfAndTheTabShowsIt()
+    Public Sub EditNotePadWritesRtfAndTheTabShowsIt()
         Dim lsFolder As String = NewLibrary()
         IO.File.WriteAllText(IO.Path.Combine(lsFolder, "Letter.DbN"), "{\rtf1\ansi Call \b Jim\b0  back\par}")
         Dim loMain As F_MDIMain = Displayed(lsFolder)
@@ -122,7 +122,7 @@ Public Class NotePadHistoryTests
     End Sub
 
     <Fact>
-    Public Sub J21_FirstOverviewFloatsInPrintWindow()
+    Public Sub FirstOverviewFloatsInPrintWindow()
         Dim lsFolder As String = NewLibrary()
         Dim loMain As New F_MDIMain
         loMain.txtLocalPath.Text = lsFolder
@@ -149,7 +149,7 @@ Public Class NotePadHistoryTests
     End Sub
 
     <Fact>
-    Public Sub J22_EditOverviewWritesLibraryOverviewThenEditsIt()
+    Public Sub EditOverviewWritesLibraryOverviewThenEditsIt()
         Dim lsFolder As String = NewLibrary()
         Dim loMain As New F_MDIMain
         loMain.txtLocalPath.Text = lsFolder
@@ -173,10 +173,10 @@ Public Class NotePadHistoryTests
 
 #End Region
 
-#Region "J23-J24 response history"
+#Region "Response history"
 
     <Fact>
-    Public Sub J23_HistoryTabShowsEachRepetitionAndCopies()
+    Public Sub HistoryTabShowsEachRepetitionAndCopies()
         Dim lsFolder As String = NewLibrary()
         WriteHistory(lsFolder, {"20240130090000", "20240131143000"}, {Prompt("Old Jones"),
             "<HistoryType><string>0</string><string>1</string><string>2</string></HistoryType><HistoryIndex><int>0</int><int>0</int><int>0</int></HistoryIndex>" &
@@ -205,7 +205,7 @@ Public Class NotePadHistoryTests
     <InlineData("rdoSelectedPlus", 3, 1, "20240131143000", True)>
     <InlineData("rdoAll", 3, 0, Nothing, False)>
     <InlineData("rdoSelected", 1, 0, Nothing, False)>
-    Public Sub J24_DeleteHistoryChoices(ByVal lsChoice As String, ByVal liStamps As Integer, ByVal liSelected As Integer,
+    Public Sub DeleteHistoryChoices(ByVal lsChoice As String, ByVal liStamps As Integer, ByVal liSelected As Integer,
                                         ByVal lsLeft As String, ByVal lbPlusOffered As Boolean)
         Dim lsFolder As String = NewLibrary()
         Dim lsStamps() As String = {"20240129080000", "20240130090000", "20240131143000"}.Skip(3 - liStamps).ToArray
