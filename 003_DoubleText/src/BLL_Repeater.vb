@@ -1778,8 +1778,9 @@ Public Class BLL_Repeater
 
             .AppendString(vbTab)
             ' The old six-character prefix is dropped and the text follows a tab.
-            If objStrings.RemoveTrailingCrLf(NextLine).Length > 6 Then
-                .AppendString(objStrings.RemoveTrailingCrLf(NextLine).Substring(6))
+            Dim tstrText As String = objStrings.RemoveTrailingCrLf(NextLine)
+            If tstrText.Length > 6 Then
+                .AppendString(tstrText.Substring(6))
             End If
 
             tstrNewLine = .FullText

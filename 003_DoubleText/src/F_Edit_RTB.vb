@@ -58,10 +58,8 @@ Public Class F_Edit_RTB
             ' tbExitNow is always True, so this is the True case: an OK close saves before
             ' returning OK.
             Case tbExitNow
-                ' Save clears this flag only when the write succeeds; on failure the form stays open.
-                mbDataChanged = True
-                Save()
-                If mbDataChanged Then
+                ' On a failed save the form stays open.
+                If Not Save() Then
                     mbOKClicked = False
                     e.Cancel = True
                     Exit Sub
@@ -298,17 +296,19 @@ Public Class F_Edit_RTB
             mtErrorMsg = ex.Message
         End Try
     End Sub
-    Public Sub Save()
+    Public Function Save() As Boolean
         Try
             ' Rich text, matching the RichText format used by LoadTheFile. (Mono's SaveFile with
             ' only a path writes plain text unless the name ends in ".rtf".)
             rtbText.SaveFile(mtFilePath, RichTextBoxStreamType.RichText)
             ' On failure the flag stays set, so closing still asks about unsaved changes.
             mbDataChanged = False
+            Return True
         Catch ex As Exception
             DisplayError(ex.Message, "Error", False)
+            Return False
         End Try
-    End Sub
+    End Function
     Public ReadOnly Property AnError() As Boolean
         Get
             ' Reflects only LoadTheFile failures; Save errors are shown to the user and not

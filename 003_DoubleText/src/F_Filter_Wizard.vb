@@ -580,8 +580,9 @@ Public Class F_Filter_Wizard
                 ' The right-clicked line of the report becomes the working line. WordWrap is off
                 ' in rtbText, so the display line index from GetLineFromCharIndex matches the
                 ' index into Lines.
-                If .GetLineFromCharIndex(.SelectionStart) < .Lines.Length Then
-                    rtbLine.Text = .Lines(.GetLineFromCharIndex(.SelectionStart))
+                Dim liLine As Integer = .GetLineFromCharIndex(.SelectionStart)
+                If liLine < .Lines.Length Then
+                    rtbLine.Text = .Lines(liLine)
                 End If
 
             End With
