@@ -643,8 +643,8 @@ Partial Public Class C_Library_File
                         ContinuedMarker &= CurrentLine.Substring(0, CurrentLine.Length - 2)
                     End If
                     ' Leading spaces of each continued line are dropped so indentation does not
-                    ' enter the joined text.
-                    CurrentLine = FileStream.ReadLine.TrimStart(CChar(" "))
+                    ' enter the joined text. A continuation on the last line joins nothing.
+                    CurrentLine = If(FileStream.ReadLine, "").TrimStart(CChar(" "))
                     bSomeText = CurrentLine.EndsWith(strCONT_CHAR)
                 Loop
                 CurrentLine = ContinuedMarker & CurrentLine
@@ -834,6 +834,11 @@ Partial Public Class C_Library_File
         mtFullPath = ""
         mtTitle = ""
         mtReminder = ""
+        mbPPCLFile = False
+        mbResponseHistory = False
+        moPrompts.Clear()
+        moLocalLists.Clear()
+        ConfigListbox()
     End Sub
     ''' <summary>
     ''' Closes the newest block only. With EndAndStart True the block ends on the last row already

@@ -318,6 +318,15 @@ Public Class MainWindowTests
         Assert.False(loFan.DuplicateBlockNames)
         Assert.Equal(1, loFan.PPCL_GOTO_LineNumbers)
         Assert.Equal(470, loFan.PPCL_GOTO_OldLineNumber(0))
+        ' Opening another file on the same object keeps nothing of the first.
+        IO.File.WriteAllText(lsFolder & "/Letter.DbC", LETTER)
+        loFan.Open(lsFolder & "\Letter.DbC")
+        Assert.Equal({False, True}, {loFan.PPCLFile, loFan.ValidFile})
+        Assert.Equal({1, 1, 9}, {loFan.PromptCount, loFan.BlockCount, loFan.RowCount})
+
+        ' A continuation on the last line joins nothing.
+        IO.File.WriteAllText(lsFolder & "/Cont.DbC", "~~~DOUBLETEXT" & vbCrLf & "Pump _")
+        Assert.Equal("Pump", New C_Library_File(lsFolder & "\Cont.DbC", True, False).FileRow(0))
 
         IO.File.WriteAllText(lsFolder & "/Plain.DbC", "Just text" & vbCrLf & "more")
         Dim loPlain As New C_Library_File(lsFolder & "\Plain.DbC", True, True)
