@@ -105,8 +105,8 @@ Public Class C_Time
         End Get
 
         Set(ByVal Value As Integer)
-            ' Keeps the current hour, so at 1430 setting Minute = 5 gives 1405. A combined value
-            ' above 2359 resets to the current time.
+            ' Keeps the current hour, so at 1430 setting Minute = 5 gives 1405. A minute above 59
+            ' or a combined value above 2359 resets to the current time.
             ValidateTime((_integerHour * 100) + Value)
 
         End Set
@@ -204,10 +204,10 @@ Public Class C_Time
         '# This subroutine checks the value of the 24-hour time and sets it if  #
         '# it is valid. If not, then the time is set to the current time.       #
         '########################################################################
-        Select Case TestTime
-            ' Only the range is checked. Hour and minute are read back from the padded string, so
-            ' 930 gives hour 9 and minute 30.
-            Case 0 To 2359
+        Select Case True
+            ' The range and the minutes (00 to 59) are checked. Hour and minute are read back from
+            ' the padded string, so 930 gives hour 9 and minute 30.
+            Case TestTime >= 0 AndAlso TestTime <= 2359 AndAlso TestTime Mod 100 <= 59
                 'Valid time
                 _integerTime = TestTime
                 _stringTime = TestTime.ToString.PadLeft(4, CChar("0"))

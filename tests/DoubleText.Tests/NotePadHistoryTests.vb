@@ -187,6 +187,8 @@ Public Class NotePadHistoryTests
 
         Assert.Equal(2, loMain.cmbTimestamps.Items.Count)
         Assert.Contains(" at 2:30 PM", CStr(loMain.cmbTimestamps.Items(0)))
+        ' A minute above 59 is no time, so the current time is taken instead.
+        Assert.NotEqual(1275, New C_Time(1275).Time24Hour)
         Assert.Equal({"Block Repeating     Name: Visit", "                    Iteration: 2", "                    Group: Visits",
                       "Prompt Required     Displayed Name: Customer", "                    Response: Ms Brown", "                    Default: Mr Smith",
                       "Insert              Displayed Name: Notes", "                    Response: >one", "                              >two"},
