@@ -9,6 +9,8 @@ Partial Public Class Print_Window
 
     ' internal
     Private miCheckPrint As Integer                     ' index into current rich text box
+    Private miPrintEnd As Integer                       ' index after the last character to print
+    Private miPrintPage As Integer                      ' number of the page being printed
     Private mtLastSavePath As String = ""          ' rtf/txt save path
     Private mbLoadingForm As Boolean = True             ' prevent recursion when form is first loaded
     Private moPrintSource As New C_Print_Source         ' what to print
@@ -218,29 +220,49 @@ Partial Public Class Print_Window
 #Region " Print Code "
 
     ''' <summary>
-    ''' Resetting to 0 makes every print job start at the first character, so a preview followed by
-    ''' a print does not resume where the preview stopped.
+    ''' Resetting makes every print job start at the first character, or the selection's, so a
+    ''' preview followed by a print does not resume where the preview stopped.
     ''' </summary>
     Private Sub moPrintDocument_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles moPrintDocument.BeginPrint
 
         ' initialize lines of text remaining on next page
         miCheckPrint = 0
+        miPrintEnd = rtbText.TextLength
+        miPrintPage = 1
+        ' A selection chosen in the print dialog prints the selected text only.
+        If moPrintDocument.PrinterSettings.PrintRange = PrintRange.Selection Then
+            miCheckPrint = rtbText.SelectionStart
+            miPrintEnd = miCheckPrint + rtbText.SelectionLength
+        End If
 
     End Sub
     ''' <summary>
-    ''' Print draws characters from miCheckPrint up to the end that fit on this page and returns the
-    ''' index of the first character not drawn. Example: 5000 characters with 2000 per page gives
+    ''' Print draws characters from miCheckPrint up to miPrintEnd that fit on this page and returns
+    ''' the index of the first character not drawn. Example: 5000 characters with 2000 per page gives
     ''' 2000, 4000, 5000, then printing stops.
     ''' </summary>
     Private Sub moPrintDocument_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles moPrintDocument.PrintPage
 
-        ' check for more pages
-        miCheckPrint = rtbText.Print(miCheckPrint, rtbText.TextLength, e)
-        If miCheckPrint < rtbText.TextLength Then
-            e.HasMorePages = True
-        Else
-            e.HasMorePages = False
-        End If
+        With moPrintDocument.PrinterSettings
+            ' A page range lays out the pages before its first page with nothing drawn.
+            If .PrintRange = PrintRange.SomePages Then
+                e.Graphics.SetClip(Rectangle.Empty)
+                Do While miPrintPage < .FromPage AndAlso miCheckPrint < miPrintEnd
+                    miCheckPrint = rtbText.Print(miCheckPrint, miPrintEnd, e)
+                    miPrintPage += 1
+                Loop
+                e.Graphics.ResetClip()
+            End If
+
+            ' check for more pages
+            miCheckPrint = rtbText.Print(miCheckPrint, miPrintEnd, e)
+            If miCheckPrint < miPrintEnd AndAlso Not (.PrintRange = PrintRange.SomePages AndAlso miPrintPage >= .ToPage) Then
+                e.HasMorePages = True
+            Else
+                e.HasMorePages = False
+            End If
+            miPrintPage += 1
+        End With
 
     End Sub
 

@@ -231,7 +231,7 @@ Public Class ClipboardPrintTests
     End Function
 
     <Fact>
-    Public Sub OverviewWindowShowsItsTextAndPreviewsEveryPage()
+    Public Sub OverviewWindowShowsItsTextPreviewsEveryPageAndPrintsTheChosenRange()
         Dim lsFolder As String = NewFolder()
         UseSettings(lsFolder)
         Dim lsPath As String = IO.Path.Combine(lsFolder, "Guide.DbO")
@@ -250,15 +250,47 @@ Public Class ClipboardPrintTests
             Answered(WhenShown(Of PrintPreviewDialog)(
                 Sub(f)
                     lsPreview = f.Document.DocumentName
+                    ' The preview lays its pages out when it paints.
+                    f.PrintPreviewControl.Refresh()
                     f.Close()
                 End Sub), Sub() loWindow.tspPreviewButton.PerformClick())
             Assert.Equal("Double Text Overview", lsPreview)
             ' Every page is laid out: each but the last asks for another.
             Assert.InRange(loMore.Count, 3, 20)
             Assert.Equal(Enumerable.Range(1, loMore.Count).Select(Function(i) i < loMore.Count), loMore)
+            ' The range chosen in the print dialog is printed: pages 2 to 3 come out as the whole
+            ' print's pages 2 and 3, and a short selection on one page.
+            Dim liPreviewed As Integer = loMore.Count
+            Dim loAll As List(Of String) = PrintedPages(loWindow, "&All")
+            Assert.Equal(liPreviewed, loAll.Count)
+            Assert.Equal(loAll.Skip(1).Take(2), PrintedPages(loWindow, "Pa&ges", "2", "3"))
+            loWindow.rtbText.Select(0, 30)
+            Assert.Single(PrintedPages(loWindow, "&Selection"))
             loWindow.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Prints through the print dialog with the Range chosen, into page pictures (PNG, Base64).
+    ''' </summary>
+    Private Shared Function PrintedPages(ByVal Window As Print_Window, ByVal Range As String, Optional ByVal FromPage As String = "", Optional ByVal ToPage As String = "") As List(Of String)
+        Dim loController As New Drawing.Printing.PreviewPrintController
+        Window.moPrintDocument.PrintController = loController
+        Answered(AnswerOK("Print",
+            Sub(d)
+                Dim loRange As GroupBox = d.Controls.OfType(Of GroupBox).First(Function(g) g.Text = "Print range")
+                loRange.Controls.OfType(Of RadioButton).First(Function(r) r.Text = Range).Checked = True
+                If FromPage <> "" Then loRange.Controls.OfType(Of TextBox).First.Text = FromPage
+                If ToPage <> "" Then loRange.Controls.OfType(Of TextBox).Last.Text = ToPage
+            End Sub), Sub() Window.tspPrint.PerformClick())
+        Return loController.GetPreviewPageInfo.Select(
+            Function(p)
+                Using loPng As New IO.MemoryStream
+                    p.Image.Save(loPng, Drawing.Imaging.ImageFormat.Png)
+                    Return Convert.ToBase64String(loPng.ToArray)
+                End Using
+            End Function).ToList
+    End Function
 
     <Fact>
     Public Sub ClipboardPrintsWithItsHeaderThroughThePdfQueue()
