@@ -46,6 +46,12 @@ Partial Public Class C_Library_File
         End If
     End Sub
     Public Sub Open(ByVal LibraryPath As String, Optional ByVal LoadText As Boolean = True)
+        ' Nothing of a file opened before is kept.
+        mbPPCLFile = False
+        mbResponseHistory = False
+        moPrompts.Clear()
+        moLocalLists.Clear()
+        ConfigListbox()
         ValidateLibraryFilepath(LibraryPath)
         If ValidFile Then
             LoadFile(LoadText)
@@ -834,11 +840,6 @@ Partial Public Class C_Library_File
         mtFullPath = ""
         mtTitle = ""
         mtReminder = ""
-        mbPPCLFile = False
-        mbResponseHistory = False
-        moPrompts.Clear()
-        moLocalLists.Clear()
-        ConfigListbox()
     End Sub
     ''' <summary>
     ''' Closes the newest block only. With EndAndStart True the block ends on the last row already
